@@ -45,8 +45,8 @@ Public Class Globals
     Public Shared Function Load_Count_fromSettings(ByVal pPraxi As String, ByVal pType As String) As String
         Dim xmlDoc As New XmlDocument
         xmlDoc.XmlResolver = Nothing
-        If IO.File.Exists(My.Application.Info.DirectoryPath & "\1032\settings_" & UserName & ".xml") Then
-            xmlDoc.Load(My.Application.Info.DirectoryPath & "\1032\settings_" & UserName & ".xml")
+        If IO.File.Exists(AppContext.BaseDirectory & "\1032\settings_" & UserName & ".xml") Then
+            xmlDoc.Load(AppContext.BaseDirectory & "\1032\settings_" & UserName & ".xml")
             Dim Node As XmlNode = xmlDoc.SelectSingleNode("/Gardetro/" & pPraxi & "/" & pType & "_" & pPraxi)
             If Not Node Is Nothing Then
                 Return Node.ChildNodes(0).InnerText
@@ -58,10 +58,10 @@ Public Class Globals
         End If
     End Function
     Public Shared Sub Save_Count_toSettings(ByVal pPraxi As String, ByVal pType As String, ByVal pCnt As String)
-        If IO.File.Exists(My.Application.Info.DirectoryPath & "\1032\settings_" & UserName & ".xml") Then
+        If IO.File.Exists(AppContext.BaseDirectory & "\1032\settings_" & UserName & ".xml") Then
             Dim xmlDoc As New XmlDocument
             xmlDoc.XmlResolver = Nothing
-            xmlDoc.Load(My.Application.Info.DirectoryPath & "\1032\settings_" & UserName & ".xml")
+            xmlDoc.Load(AppContext.BaseDirectory & "\1032\settings_" & UserName & ".xml")
             Dim Node As XmlNode = xmlDoc.SelectSingleNode("/Gardetro/" & pPraxi & "/" & pType & "_" & pPraxi)
             If Not Node Is Nothing Then
                 Node.ChildNodes(0).InnerText = pCnt
@@ -82,12 +82,12 @@ Public Class Globals
                     TMPNode.AppendChild(xfg)
                 End If
             End If
-            xmlDoc.Save(My.Application.Info.DirectoryPath & "\1032\settings_" & UserName & ".xml")
+            xmlDoc.Save(AppContext.BaseDirectory & "\1032\settings_" & UserName & ".xml")
         Else
             Dim xmlset As New XmlWriterSettings()
             xmlset.Encoding = System.Text.Encoding.UTF8
             xmlset.Indent = True
-            Dim SettingsWriter As XmlWriter = XmlWriter.Create(My.Application.Info.DirectoryPath & "\1032\settings_" & UserName & ".xml", xmlset)
+            Dim SettingsWriter As XmlWriter = XmlWriter.Create(AppContext.BaseDirectory & "\1032\settings_" & UserName & ".xml", xmlset)
             Try
                 With SettingsWriter
                     .WriteStartDocument()

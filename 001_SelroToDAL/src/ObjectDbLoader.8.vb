@@ -8,7 +8,7 @@ Partial Public Class ObjectDbLoader
 	''' <summary>
 	'''  Loads all instances of <see cref="Gardetro_Gen"/> from db 
 	''' </summary>
-	Public Shared Function LoadAllGardetro_GenFromDb(ByVal iCount As Integer) As Gardetro_GenCollection
+	Public Overloads Shared Function LoadAllGardetro_GenFromDb(ByVal iCount As Integer) As Gardetro_GenCollection
 
 		' Every column read by name below has to be in Gardetro_Gen.SelectStatement. A missing or
 		' renamed column makes dr("...") throw IndexOutOfRangeException, and no collection is

@@ -76,14 +76,14 @@ Public Class Action
     End Property
 #End Region
     ''' <summary>
-    ''' Not part of IAction; it matches the T2.AppName column of SelectStatement.
+    ''' It matches the T2.AppName column of SelectStatement.
     ''' </summary>
-    Public ReadOnly Property AppNAme_IsNull() As Boolean
+    Public ReadOnly Property AppNAme_IsNull() As Boolean Implements SelroTo.Interfaces.IAction.AppNAme_IsNull
         Get
             Return _AppName Is Nothing
         End Get
     End Property
-    Public Property AppName() As Object
+    Public Property AppName() As Object Implements SelroTo.Interfaces.IAction.AppName
         Get
             If AppNAme_IsNull Then Return Nothing
             Return CStr(_AppName)

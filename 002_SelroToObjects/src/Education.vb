@@ -10,12 +10,12 @@ Public Class Education
     ''' <summary>
     ''' True only for Nothing. A DBNull value counts as set.
     ''' </summary>
-    Public ReadOnly Property EducationID_IsNull() As Boolean
+    Public ReadOnly Property EducationID_IsNull() As Boolean Implements SelroTo.Interfaces.IEducation.EducationID_IsNull
         Get
             Return _EducationID Is Nothing
         End Get
     End Property
-    Public Property EducationID() As Object
+    Public Property EducationID() As Object Implements SelroTo.Interfaces.IEducation.EducationID
         Get
             If EducationID_IsNull Then
                 Return Nothing
@@ -30,12 +30,12 @@ Public Class Education
         End Set
     End Property
     Dim _EducationDescr As System.Object
-    Public ReadOnly Property EducationDescr_IsNull() As Boolean
+    Public ReadOnly Property EducationDescr_IsNull() As Boolean Implements SelroTo.Interfaces.IEducation.EducationDescr_IsNull
         Get
             Return _EducationDescr Is Nothing
         End Get
     End Property
-    Public Property EducationDescr() As Object
+    Public Property EducationDescr() As Object Implements SelroTo.Interfaces.IEducation.EducationDescr
         Get
             If EducationDescr_IsNull Then
                 Return Nothing
@@ -48,7 +48,7 @@ Public Class Education
         End Set
     End Property
     Dim f_Educ_StatID As System.Object
-    Public Property Educ_StatID() As Object
+    Public Property Educ_StatID() As Object Implements SelroTo.Interfaces.IEducation.Educ_StatID
         Get
             ' Unlike the other getters, any conversion failure returns Nothing instead of
             ' throwing.

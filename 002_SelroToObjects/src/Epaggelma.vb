@@ -7,12 +7,12 @@ Public Class Epaggelma
     ''' </summary>
     Public Shared SelectStatement As String = "T1." & Tables_Var.JobID & ", T1." & Tables_Var.JobDescr & " FROM " & Tables_Var.ListJobs & " T1"
     Dim _EpagID As System.Object
-    Public ReadOnly Property EpagID_IsNull() As Boolean
+    Public ReadOnly Property EpagID_IsNull() As Boolean Implements SelroTo.Interfaces.IEpaggelma.EpagID_IsNull
         Get
             Return _EpagID Is Nothing
         End Get
     End Property
-    Public Property EpagID() As Object
+    Public Property EpagID() As Object Implements SelroTo.Interfaces.IEpaggelma.EpagID
         Get
             If EpagID_IsNull Then
                 Return Nothing
@@ -26,12 +26,12 @@ Public Class Epaggelma
         End Set
     End Property
     Dim _EpagDescr As System.Object
-    Public ReadOnly Property EpagDescr_IsNull() As Boolean
+    Public ReadOnly Property EpagDescr_IsNull() As Boolean Implements SelroTo.Interfaces.IEpaggelma.EpagDescr_IsNull
         Get
             Return _EpagDescr Is Nothing
         End Get
     End Property
-    Public Property EpagDescr() As Object
+    Public Property EpagDescr() As Object Implements SelroTo.Interfaces.IEpaggelma.EpagDescr
         Get
             If EpagDescr_IsNull Then
                 Return Nothing

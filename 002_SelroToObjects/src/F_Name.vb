@@ -7,12 +7,12 @@ Public Class F_Name
     ''' </summary>
     Public Shared SelectStatement As String = "T1.NameID, T1.NameDescr FROM Torlafen_F_Name T1"
     Dim _NameID As System.Object
-    Public ReadOnly Property NameID_IsNull() As Boolean
+    Public ReadOnly Property NameID_IsNull() As Boolean Implements SelroTo.Interfaces.IF_Name.NameID_IsNull
         Get
             Return _NameID Is Nothing
         End Get
     End Property
-    Public Property NameID() As Object
+    Public Property NameID() As Object Implements SelroTo.Interfaces.IF_Name.NameID
         Get
             If NameID_IsNull Then
                 Return Nothing
@@ -27,12 +27,12 @@ Public Class F_Name
         End Set
     End Property
     Dim _NameDescr As System.Object
-    Public ReadOnly Property NameDescr_IsNull() As Boolean
+    Public ReadOnly Property NameDescr_IsNull() As Boolean Implements SelroTo.Interfaces.IF_Name.NameDescr_IsNull
         Get
             Return _NameDescr Is Nothing
         End Get
     End Property
-    Public Property NameDescr() As Object
+    Public Property NameDescr() As Object Implements SelroTo.Interfaces.IF_Name.NameDescr
         Get
             If NameDescr_IsNull Then
                 Return Nothing

@@ -9,12 +9,12 @@ Public Class F_Surname
     ''' <summary>
     ''' True only for Nothing. A stored DBNull.Value reads as set and makes CLng throw.
     ''' </summary>
-    Public ReadOnly Property SurnameID_IsNull() As Boolean
+    Public ReadOnly Property SurnameID_IsNull() As Boolean Implements SelroTo.Interfaces.IF_Surname.SurnameID_IsNull
         Get
             Return _SurnameID Is Nothing
         End Get
     End Property
-    Public Property SurnameID() As Object
+    Public Property SurnameID() As Object Implements SelroTo.Interfaces.IF_Surname.SurnameID
         Get
             If SurnameID_IsNull Then
                 Return Nothing
@@ -27,12 +27,12 @@ Public Class F_Surname
         End Set
     End Property
     Dim _SurnameDescr As System.Object
-    Public ReadOnly Property SurnameDescr_IsNull() As Boolean
+    Public ReadOnly Property SurnameDescr_IsNull() As Boolean Implements SelroTo.Interfaces.IF_Surname.SurnameDescr_IsNull
         Get
             Return _SurnameDescr Is Nothing
         End Get
     End Property
-    Public Property SurnameDescr() As Object
+    Public Property SurnameDescr() As Object Implements SelroTo.Interfaces.IF_Surname.SurnameDescr
         Get
             If SurnameDescr_IsNull Then
                 Return Nothing

@@ -1,5 +1,5 @@
 Imports SelroTo.Interfaces
-Imports SelroTo.Interfaces.Tables_Var
+Imports SelroTo.Objects.Tables_Var
 
 ''' <summary>
 ''' Typed wrapper over CollectionBase for Gardetro_Death records. The typed Add and Insert accept

@@ -11,12 +11,12 @@ Public Class Klinikes
     ''' This and the other _IsNull checks test only for Nothing. A DBNull.Value assigned from a
     ''' reader counts as set.
     ''' </summary>
-    Public ReadOnly Property ClinicID_IsNull() As Boolean
+    Public ReadOnly Property ClinicID_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.ClinicID_IsNull
         Get
             Return _ClinicID Is Nothing
         End Get
     End Property
-    Public Property ClinicID() As Object
+    Public Property ClinicID() As Object Implements SelroTo.Interfaces.IKlinikes.ClinicID
         Get
             If ClinicID_IsNull Then
                 ' Returns Nothing, not 0, when unset, so callers must test for Nothing before
@@ -33,12 +33,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _PERIGRAFH As System.Object
-    Public ReadOnly Property PERIGRAFH_IsNull() As Boolean
+    Public ReadOnly Property PERIGRAFH_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.PERIGRAFH_IsNull
         Get
             Return _PERIGRAFH Is Nothing
         End Get
     End Property
-    Public Property PERIGRAFH() As Object
+    Public Property PERIGRAFH() As Object Implements SelroTo.Interfaces.IKlinikes.PERIGRAFH
         Get
             If PERIGRAFH_IsNull Then
                 Return Nothing
@@ -54,12 +54,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _ODOS As System.Object
-    Public ReadOnly Property ODOS_IsNull() As Boolean
+    Public ReadOnly Property ODOS_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.ODOS_IsNull
         Get
             Return _ODOS Is Nothing
         End Get
     End Property
-    Public Property ODOS() As Object
+    Public Property ODOS() As Object Implements SelroTo.Interfaces.IKlinikes.ODOS
         Get
             If ODOS_IsNull Then
                 Return Nothing
@@ -72,12 +72,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _NUM_ODOS As System.Object
-    Public ReadOnly Property NUM_ODOS_IsNull() As Boolean
+    Public ReadOnly Property NUM_ODOS_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.NUM_ODOS_IsNull
         Get
             Return _NUM_ODOS Is Nothing
         End Get
     End Property
-    Public Property NUM_ODOS() As Object
+    Public Property NUM_ODOS() As Object Implements SelroTo.Interfaces.IKlinikes.NUM_ODOS
         Get
             If NUM_ODOS_IsNull Then
                 Return Nothing
@@ -92,12 +92,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _EPON_YPAL As System.Object
-    Public ReadOnly Property EPON_YPAL_IsNull() As Boolean
+    Public ReadOnly Property EPON_YPAL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.EPON_YPAL_IsNull
         Get
             Return _EPON_YPAL Is Nothing
         End Get
     End Property
-    Public Property EPON_YPAL() As Object
+    Public Property EPON_YPAL() As Object Implements SelroTo.Interfaces.IKlinikes.EPON_YPAL
         Get
             If EPON_YPAL_IsNull Then
                 Return Nothing
@@ -110,12 +110,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _ONOM_YPAL As System.Object
-    Public ReadOnly Property ONOM_YPAL_IsNull() As Boolean
+    Public ReadOnly Property ONOM_YPAL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.ONOM_YPAL_IsNull
         Get
             Return _ONOM_YPAL Is Nothing
         End Get
     End Property
-    Public Property ONOM_YPAL() As Object
+    Public Property ONOM_YPAL() As Object Implements SelroTo.Interfaces.IKlinikes.ONOM_YPAL
         Get
             If ONOM_YPAL_IsNull Then
                 Return Nothing
@@ -128,12 +128,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _ADT_DHL As System.Object
-    Public ReadOnly Property ADT_DHL_IsNull() As Boolean
+    Public ReadOnly Property ADT_DHL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.ADT_DHL_IsNull
         Get
             Return _ADT_DHL Is Nothing
         End Get
     End Property
-    Public Property ADT_DHL() As Object
+    Public Property ADT_DHL() As Object Implements SelroTo.Interfaces.IKlinikes.ADT_DHL
         Get
             If ADT_DHL_IsNull Then
                 Return Nothing
@@ -146,12 +146,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _ROAD_YPAL As System.Object
-    Public ReadOnly Property ROAD_YPAL_IsNull() As Boolean
+    Public ReadOnly Property ROAD_YPAL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.ROAD_YPAL_IsNull
         Get
             Return _ROAD_YPAL Is Nothing
         End Get
     End Property
-    Public Property ROAD_YPAL() As Object
+    Public Property ROAD_YPAL() As Object Implements SelroTo.Interfaces.IKlinikes.ROAD_YPAL
         Get
             If ROAD_YPAL_IsNull Then
                 Return Nothing
@@ -164,12 +164,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _NUM_ROAD_YPAL As System.Object
-    Public ReadOnly Property NUM_ROAD_YPAL_IsNull() As Boolean
+    Public ReadOnly Property NUM_ROAD_YPAL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.NUM_ROAD_YPAL_IsNull
         Get
             Return _NUM_ROAD_YPAL Is Nothing
         End Get
     End Property
-    Public Property NUM_ROAD_YPAL() As Object
+    Public Property NUM_ROAD_YPAL() As Object Implements SelroTo.Interfaces.IKlinikes.NUM_ROAD_YPAL
         Get
             If NUM_ROAD_YPAL_IsNull Then
                 Return Nothing
@@ -183,12 +183,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _DIMOS_YPAL As System.Object
-    Public ReadOnly Property DIMOS_YPAL_IsNull() As Boolean
+    Public ReadOnly Property DIMOS_YPAL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.DIMOS_YPAL_IsNull
         Get
             Return _DIMOS_YPAL Is Nothing
         End Get
     End Property
-    Public Property DIMOS_YPAL() As Object
+    Public Property DIMOS_YPAL() As Object Implements SelroTo.Interfaces.IKlinikes.DIMOS_YPAL
         Get
             If DIMOS_YPAL_IsNull Then
                 Return Nothing
@@ -201,12 +201,12 @@ Public Class Klinikes
         End Set
     End Property
     Dim _NOMOS_YPAL As System.Object
-    Public ReadOnly Property NOMOS_YPAL_IsNull() As Boolean
+    Public ReadOnly Property NOMOS_YPAL_IsNull() As Boolean Implements SelroTo.Interfaces.IKlinikes.NOMOS_YPAL_IsNull
         Get
             Return _NOMOS_YPAL Is Nothing
         End Get
     End Property
-    Public Property NOMOS_YPAL() As Object
+    Public Property NOMOS_YPAL() As Object Implements SelroTo.Interfaces.IKlinikes.NOMOS_YPAL
         Get
             If NOMOS_YPAL_IsNull Then
                 Return Nothing

@@ -43,7 +43,7 @@ Imports SelroTo.Interfaces
 #End Region
 
 #Region "Public Properties"
-    Public Property IsDefault As Object
+    Public Property IsDefault As Object Implements ILixiarxos.IsDefault
         Get
             If Me.IsDefault_IsNull Then
                 Return Nothing
@@ -60,13 +60,13 @@ Imports SelroTo.Interfaces
     ''' <summary>
     ''' This tests only for Nothing, so a stored DBNull counts as not null.
     ''' </summary>
-    Public ReadOnly Property IsDefault_IsNull As Boolean
+    Public ReadOnly Property IsDefault_IsNull As Boolean Implements ILixiarxos.IsDefault_IsNull
         Get
             Return _IsDefault Is Nothing
         End Get
     End Property
 
-    Public Property LixiarxosID As Object
+    Public Property LixiarxosID As Object Implements ILixiarxos.LixiarxosID
         Get
             If Me.LixiarxosID_IsNull Then
                 Return Nothing
@@ -78,13 +78,13 @@ Imports SelroTo.Interfaces
         End Set
     End Property
 
-    Public ReadOnly Property LixiarxosID_IsNull As Boolean
+    Public ReadOnly Property LixiarxosID_IsNull As Boolean Implements ILixiarxos.LixiarxosID_IsNull
         Get
             Return _LixiarxosID Is Nothing
         End Get
     End Property
 
-    Public Property LixiarxosName As Object
+    Public Property LixiarxosName As Object Implements ILixiarxos.LixiarxosName
         Get
             If Me.LixiarxosName_IsNull Then
                 Return Nothing
@@ -96,13 +96,13 @@ Imports SelroTo.Interfaces
         End Set
     End Property
 
-    Public ReadOnly Property LixiarxosName_IsNull As Boolean
+    Public ReadOnly Property LixiarxosName_IsNull As Boolean Implements ILixiarxos.LixiarxosName_IsNull
         Get
             Return _LixiarxosName Is Nothing
         End Get
     End Property
 
-    Public Property LixiarxosText As Object
+    Public Property LixiarxosText As Object Implements ILixiarxos.LixiarxosText
         Get
             If Me.LixiarxosText_IsNull Then
                 Return Nothing
@@ -114,7 +114,7 @@ Imports SelroTo.Interfaces
         End Set
     End Property
 
-    Public ReadOnly Property LixiarxosText_IsNull As Boolean
+    Public ReadOnly Property LixiarxosText_IsNull As Boolean Implements ILixiarxos.LixiarxosText_IsNull
         Get
             Return _LixiarxosText Is Nothing
         End Get

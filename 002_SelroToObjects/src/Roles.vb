@@ -17,7 +17,7 @@ Public Class Role
   ''' Only Nothing counts as null here. A DBNull.Value stored through the setter reports False,
   ''' and reading RoleID then throws.
   ''' </summary>
-  Public ReadOnly Property RoleID_IsNull() As Boolean
+  Public ReadOnly Property RoleID_IsNull() As Boolean Implements IRole.RoleID_IsNull
     Get
       Return (_RoleID Is Nothing)
     End Get
@@ -35,7 +35,7 @@ Public Class Role
     End Set
   End Property
 
-  Public ReadOnly Property RoleDescr_IsNull() As Boolean
+  Public ReadOnly Property RoleDescr_IsNull() As Boolean Implements IRole.RoleDescr_IsNull
     Get
       Return (_RoleDescr Is Nothing)
     End Get
@@ -51,7 +51,7 @@ Public Class Role
     End Set
   End Property
 
-  Public ReadOnly Property AppID_IsNull() As Boolean
+  Public ReadOnly Property AppID_IsNull() As Boolean Implements IRole.AppID_IsNull
     Get
       Return (_AppID Is Nothing)
     End Get
@@ -67,7 +67,7 @@ Public Class Role
     End Set
   End Property
 
-  Public ReadOnly Property AppName_IsNull() As Boolean
+  Public ReadOnly Property AppName_IsNull() As Boolean Implements IRole.AppName_IsNull
     Get
       Return (_AppName Is Nothing)
     End Get
@@ -154,7 +154,7 @@ Public Class Surnames
   Private _SurnameID As Object
   Private _SurnameDescr As Object
 
-  Public ReadOnly Property SurnameID_IsNull() As Boolean
+  Public ReadOnly Property SurnameID_IsNull() As Boolean Implements ISurnames.SurnameID_IsNull
     Get
       Return (_SurnameID Is Nothing)
     End Get
@@ -170,7 +170,7 @@ Public Class Surnames
     End Set
   End Property
 
-  Public ReadOnly Property SurnameDescr_IsNull() As Boolean
+  Public ReadOnly Property SurnameDescr_IsNull() As Boolean Implements ISurnames.SurnameDescr_IsNull
     Get
       Return (_SurnameDescr Is Nothing)
     End Get

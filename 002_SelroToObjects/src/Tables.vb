@@ -66,7 +66,7 @@ Public Class Ota
     ''' The check only looks for Nothing. DBNull.Value counts as present and then fails in CLng
     ''' on read, so whoever fills the object must map DBNull to Nothing before assigning.
     ''' </summary>
-    Public ReadOnly Property OtaID_IsNull() As Boolean
+    Public ReadOnly Property OtaID_IsNull() As Boolean Implements IOta.OtaID_IsNull
         Get
             Return _OtaID Is Nothing
         End Get
@@ -88,7 +88,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property IsDimos_IsNull() As Boolean
+    Public ReadOnly Property IsDimos_IsNull() As Boolean Implements IOta.IsDimos_IsNull
         Get
             Return _IsDimos Is Nothing
         End Get
@@ -108,7 +108,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property OtaDescr_IsNull() As Boolean
+    Public ReadOnly Property OtaDescr_IsNull() As Boolean Implements IOta.OtaDescr_IsNull
         Get
             Return _OtaDescr Is Nothing
         End Get
@@ -126,7 +126,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property NomosID_IsNull() As Boolean
+    Public ReadOnly Property NomosID_IsNull() As Boolean Implements IOta.NomosID_IsNull
         Get
             Return _NomosID Is Nothing
         End Get
@@ -144,7 +144,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property NomarxID_IsNull() As Boolean
+    Public ReadOnly Property NomarxID_IsNull() As Boolean Implements IOta.NomarxID_IsNull
         Get
             Return _NomarxID Is Nothing
         End Get
@@ -162,7 +162,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property OtaPopul_IsNull() As Boolean
+    Public ReadOnly Property OtaPopul_IsNull() As Boolean Implements IOta.OtaPopul_IsNull
         Get
             Return _OtaPopul Is Nothing
         End Get
@@ -180,7 +180,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property IsSpecialGardetro_IsNull() As Boolean
+    Public ReadOnly Property IsSpecialGardetro_IsNull() As Boolean Implements IOta.IsSpecialGardetro_IsNull
         Get
             Return _IsSpecialGardetro Is Nothing
         End Get
@@ -198,7 +198,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property Kod_Eklog_IsNull() As Boolean
+    Public ReadOnly Property Kod_Eklog_IsNull() As Boolean Implements IOta.Kod_Eklog_IsNull
         Get
             Return _Kod_Eklog Is Nothing
         End Get
@@ -216,7 +216,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property NomosDescr_IsNull() As Boolean
+    Public ReadOnly Property NomosDescr_IsNull() As Boolean Implements IOta.NomosDescr_IsNull
         Get
             Return _NomosDescr Is Nothing
         End Get
@@ -234,7 +234,7 @@ Public Class Ota
         End Set
     End Property
 
-    Public ReadOnly Property NomarxDescr_IsNull() As Boolean
+    Public ReadOnly Property NomarxDescr_IsNull() As Boolean Implements IOta.NomarxDescr_IsNull
         Get
             Return _NomarxDescr Is Nothing
         End Get
@@ -326,7 +326,7 @@ End Class
                            "T1.OTA_Perifereia, T1.OTA_DD_ID,T3.DDDescr, T1.OTA_ID,T2.otadescr from (" & _
                            "selroto_params T1 left join " & Tables_Var.ListOta & " T2 on T1.Ota_ID=T2.OtaID) left join " & Tables_Var.ListDD & " T3 on T1.Ota_DD_ID=T3.DDID"
 
-    Public ReadOnly Property Ota_IsDImos_IsNull() As Boolean
+    Public ReadOnly Property Ota_IsDImos_IsNull() As Boolean Implements IOTA_Params.Ota_IsDImos_IsNull
         Get
             Return _Ota_IsDimos Is Nothing
         End Get
@@ -344,7 +344,7 @@ End Class
         End Set
     End Property
 
-    Public ReadOnly Property Ota_Text_IsNull() As Boolean
+    Public ReadOnly Property Ota_Text_IsNull() As Boolean Implements IOTA_Params.Ota_Text_IsNull
         Get
             Return _Ota_Text Is Nothing
         End Get
@@ -363,7 +363,7 @@ End Class
     End Property
 
 
-    Public ReadOnly Property Ota_Name_IsNull() As Boolean
+    Public ReadOnly Property Ota_Name_IsNull() As Boolean Implements IOTA_Params.Ota_Name_IsNull
         Get
             Return _Ota_Name Is Nothing
         End Get
@@ -382,7 +382,7 @@ End Class
     End Property
 
 
-    Public ReadOnly Property Ota_Name_Gen_IsNull() As Boolean
+    Public ReadOnly Property Ota_Name_Gen_IsNull() As Boolean Implements IOTA_Params.Ota_Name_Gen_IsNull
         Get
             Return _Ota_Name_Gen Is Nothing
         End Get
@@ -401,7 +401,7 @@ End Class
     End Property
 
 
-    Public ReadOnly Property Ota_Nomarxia_IsNull() As Boolean
+    Public ReadOnly Property Ota_Nomarxia_IsNull() As Boolean Implements IOTA_Params.Ota_Nomarxia_IsNull
         Get
             Return _Ota_Nomarxia Is Nothing
         End Get
@@ -420,7 +420,7 @@ End Class
     End Property
 
 
-    Public ReadOnly Property Ota_Perifereia_IsNull() As Boolean
+    Public ReadOnly Property Ota_Perifereia_IsNull() As Boolean Implements IOTA_Params.Ota_Perifereia_IsNull
         Get
             Return _Ota_Perifereia Is Nothing
         End Get
@@ -439,7 +439,7 @@ End Class
     End Property
 
 
-    Public ReadOnly Property Ota_DD_ID_IsNull() As Boolean
+    Public ReadOnly Property Ota_DD_ID_IsNull() As Boolean Implements IOTA_Params.Ota_DD_ID_IsNull
         Get
             Return _Ota_DD_ID Is Nothing
         End Get
@@ -459,7 +459,7 @@ End Class
         End Set
     End Property
 
-    Public ReadOnly Property Ota_ID_IsNull() As Boolean
+    Public ReadOnly Property Ota_ID_IsNull() As Boolean Implements IOTA_Params.Ota_ID_IsNull
         Get
             Return _Ota_ID Is Nothing
         End Get
@@ -477,7 +477,7 @@ End Class
         End Set
     End Property
 
-    Public ReadOnly Property OtaDescr_IsNull() As Boolean
+    Public ReadOnly Property OtaDescr_IsNull() As Boolean Implements IOTA_Params.OtaDescr_IsNull
         Get
             Return _OtaDescr Is Nothing
         End Get
@@ -495,7 +495,7 @@ End Class
         End Set
     End Property
 
-    Public ReadOnly Property OtaDDDescr_IsNull() As Boolean
+    Public ReadOnly Property OtaDDDescr_IsNull() As Boolean Implements IOTA_Params.OtaDDDescr_IsNull
         Get
             Return _OtaDDDescr Is Nothing
         End Get
@@ -513,7 +513,7 @@ End Class
         End Set
     End Property
 
-    Public ReadOnly Property TorlafenKeys_IsNull() As Boolean
+    Public ReadOnly Property TorlafenKeys_IsNull() As Boolean Implements IOTA_Params.TorlafenKeys_IsNull
         Get
             Return _TorlafenKeys Is Nothing
         End Get
@@ -639,7 +639,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property ReportID_IsNull() As Boolean
+    Public ReadOnly Property ReportID_IsNull() As Boolean Implements IReport.ReportID_IsNull
         Get
             Return _ReportID Is Nothing
         End Get
@@ -657,7 +657,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property ReportTitle_IsNull() As Boolean
+    Public ReadOnly Property ReportTitle_IsNull() As Boolean Implements IReport.ReportTitle_IsNull
         Get
             Return _ReportTitle Is Nothing
         End Get
@@ -675,7 +675,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property SQLQuery_IsNull() As Boolean
+    Public ReadOnly Property SQLQuery_IsNull() As Boolean Implements IReport.SQLQuery_IsNull
         Get
             Return _SQLQuery Is Nothing
         End Get
@@ -693,7 +693,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property ReportType_IsNull() As Boolean
+    Public ReadOnly Property ReportType_IsNull() As Boolean Implements IReport.ReportType_IsNull
         Get
             Return _ReportType Is Nothing
         End Get
@@ -713,7 +713,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property Sequence_IsNull() As Boolean
+    Public ReadOnly Property Sequence_IsNull() As Boolean Implements IReport.Sequence_IsNull
         Get
             Return _Sequence Is Nothing
         End Get
@@ -731,7 +731,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property ReportFileName_IsNull() As Boolean
+    Public ReadOnly Property ReportFileName_IsNull() As Boolean Implements IReport.ReportFileName_IsNull
         Get
             Return _ReportFileName Is Nothing
         End Get
@@ -749,7 +749,7 @@ Public Class Report
         End Set
     End Property
 
-    Public ReadOnly Property ReportCategory_IsNull() As Boolean
+    Public ReadOnly Property ReportCategory_IsNull() As Boolean Implements IReport.ReportCategory_IsNull
         Get
             Return _ReportCategory Is Nothing
         End Get
@@ -844,7 +844,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property ReportID_IsNull() As Boolean
+    Public ReadOnly Property ReportID_IsNull() As Boolean Implements IReportParameter.ReportID_IsNull
         Get
             Return _ReportID Is Nothing
         End Get
@@ -862,7 +862,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property ParameterID_IsNull() As Boolean
+    Public ReadOnly Property ParameterID_IsNull() As Boolean Implements IReportParameter.ParameterID_IsNull
         Get
             Return _ParameterID Is Nothing
         End Get
@@ -880,7 +880,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property Caption_IsNull() As Boolean
+    Public ReadOnly Property Caption_IsNull() As Boolean Implements IReportParameter.Caption_IsNull
         Get
             Return _Caption Is Nothing
         End Get
@@ -898,7 +898,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property Name_IsNull() As Boolean
+    Public ReadOnly Property Name_IsNull() As Boolean Implements IReportParameter.Name_IsNull
         Get
             Return _Name Is Nothing
         End Get
@@ -916,7 +916,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property ParameterType_IsNull() As Boolean
+    Public ReadOnly Property ParameterType_IsNull() As Boolean Implements IReportParameter.ParameterType_IsNull
         Get
             Return _ParameterType Is Nothing
         End Get
@@ -934,7 +934,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property SQLQuery_IsNull() As Boolean
+    Public ReadOnly Property SQLQuery_IsNull() As Boolean Implements IReportParameter.SQLQuery_IsNull
         Get
             Return _SQLQuery Is Nothing
         End Get
@@ -952,7 +952,7 @@ Public Class ReportParameter
         End Set
     End Property
 
-    Public ReadOnly Property Sequence_IsNull() As Boolean
+    Public ReadOnly Property Sequence_IsNull() As Boolean Implements IReportParameter.Sequence_IsNull
         Get
             Return _Sequence Is Nothing
         End Get

@@ -10,7 +10,7 @@ Public Class Thriskeuma
   Private _ThriskID As Object
   Private _ThriskDescr As Object
 
-  Public ReadOnly Property ThriskID_IsNull() As Boolean
+  Public ReadOnly Property ThriskID_IsNull() As Boolean Implements IThriskeuma.ThriskID_IsNull
     Get
       Return (_ThriskID Is Nothing)
     End Get
@@ -27,7 +27,7 @@ Public Class Thriskeuma
     End Set
   End Property
 
-  Public ReadOnly Property ThriskDescr_IsNull() As Boolean
+  Public ReadOnly Property ThriskDescr_IsNull() As Boolean Implements IThriskeuma.ThriskDescr_IsNull
     Get
       Return (_ThriskDescr Is Nothing)
     End Get

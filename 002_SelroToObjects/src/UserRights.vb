@@ -20,7 +20,7 @@ Public Class UserRight
   ''' Only Nothing counts as null. A DBNull.Value stored through the setter reports False and
   ''' makes RoleID throw on read.
   ''' </summary>
-  Public ReadOnly Property RoleID_IsNull() As Boolean
+  Public ReadOnly Property RoleID_IsNull() As Boolean Implements IUserRight.RoleID_IsNull
     Get
       Return (_RoleID Is Nothing)
     End Get
@@ -36,7 +36,7 @@ Public Class UserRight
     End Set
   End Property
 
-  Public ReadOnly Property ActionID_IsNull() As Boolean
+  Public ReadOnly Property ActionID_IsNull() As Boolean Implements IUserRight.ActionID_IsNull
     Get
       Return (_ActionID Is Nothing)
     End Get
@@ -53,7 +53,7 @@ Public Class UserRight
     End Set
   End Property
 
-  Public ReadOnly Property ActionDescr_IsNull() As Boolean
+  Public ReadOnly Property ActionDescr_IsNull() As Boolean Implements IUserRight.ActionDescr_IsNull
     Get
       Return (_ActionDescr Is Nothing)
     End Get
@@ -69,7 +69,7 @@ Public Class UserRight
     End Set
   End Property
 
-  Public ReadOnly Property RoleDescr_IsNull() As Boolean
+  Public ReadOnly Property RoleDescr_IsNull() As Boolean Implements IUserRight.RoleDescr_IsNull
     Get
       Return (_RoleDescr Is Nothing)
     End Get
@@ -85,7 +85,7 @@ Public Class UserRight
     End Set
   End Property
 
-  Public ReadOnly Property ActionAppID_IsNull() As Boolean
+  Public ReadOnly Property ActionAppID_IsNull() As Boolean Implements IUserRight.ActionAppID_IsNull
     Get
       Return (_ActionAppID Is Nothing)
     End Get
@@ -105,7 +105,7 @@ Public Class UserRight
     End Set
   End Property
 
-  Public ReadOnly Property RoleAppID_IsNull() As Boolean
+  Public ReadOnly Property RoleAppID_IsNull() As Boolean Implements IUserRight.RoleAppID_IsNull
     Get
       Return (_RoleAppID Is Nothing)
     End Get
@@ -197,7 +197,7 @@ Public Class UserRole
   Private _RoleDescr As Object
   Private _AppID As Object
 
-  Public ReadOnly Property UserID_IsNull() As Boolean
+  Public ReadOnly Property UserID_IsNull() As Boolean Implements IUserRole.UserID_IsNull
     Get
       Return (_UserID Is Nothing)
     End Get
@@ -213,7 +213,7 @@ Public Class UserRole
     End Set
   End Property
 
-  Public ReadOnly Property RoleID_IsNull() As Boolean
+  Public ReadOnly Property RoleID_IsNull() As Boolean Implements IUserRole.RoleID_IsNull
     Get
       Return (_RoleID Is Nothing)
     End Get
@@ -229,7 +229,7 @@ Public Class UserRole
     End Set
   End Property
 
-  Public ReadOnly Property RoleDescr_IsNull() As Boolean
+  Public ReadOnly Property RoleDescr_IsNull() As Boolean Implements IUserRole.RoleDescr_IsNull
     Get
       Return (_RoleDescr Is Nothing)
     End Get
@@ -245,7 +245,7 @@ Public Class UserRole
     End Set
   End Property
 
-  Public ReadOnly Property AppID_IsNull() As Boolean
+  Public ReadOnly Property AppID_IsNull() As Boolean Implements IUserRole.AppID_IsNull
     Get
       Return (_AppID Is Nothing)
     End Get
@@ -261,7 +261,7 @@ Public Class UserRole
     End Set
   End Property
 
-  Public ReadOnly Property UserFullName_IsNull() As Boolean
+  Public ReadOnly Property UserFullName_IsNull() As Boolean Implements IUserRole.UserFullName_IsNull
     Get
       Return (_UserFullName Is Nothing)
     End Get
@@ -277,7 +277,7 @@ Public Class UserRole
     End Set
   End Property
 
-  Public ReadOnly Property AppName_IsNull() As Boolean
+  Public ReadOnly Property AppName_IsNull() As Boolean Implements IUserRole.AppName_IsNull
     Get
       Return (_AppName Is Nothing)
     End Get

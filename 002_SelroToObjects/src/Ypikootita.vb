@@ -27,7 +27,7 @@ Imports SelroTo.Interfaces
             If YpikID_IsNull Then Return Nothing
             ' Any Object can be stored, but this cast throws unless it converts to Long;
             ' DBNull.Value is not Nothing, so a missing ID must be stored as Nothing.
-            Return CType(_YpikID, [Long])
+            Return CType(_YpikID, Long)
         End Get
         Set(ByVal Value As Object)
             _YpikID = Value

@@ -91,10 +91,9 @@
         ElseIf InStr(word, "οπούλου") > 0 AndAlso Type = "Male" Then
             Surname = Mid(word, 1, InStr(word, "οπούλου") - 1) + "όπουλος"
         Else
-            ' Keys come in Hashtable order, not in the order added, and the first ending that
-            ' matches wins. A word ending in "ίου" also ends in "ου", so which entry applies
-            ' depends on that order.
-            For Each Key As String In endings.Keys
+            ' The longest ending that matches wins, so a word ending in "ίου" takes that entry
+            ' and not the shorter "ου".
+            For Each Key As String In endings.Keys.Cast(Of String)().OrderByDescending(Function(k) k.Length)
                 If word.EndsWith(Key) Then
                     Surname = Left(word, word.Length - Key.Length) & endings(Key)
                     Exit For

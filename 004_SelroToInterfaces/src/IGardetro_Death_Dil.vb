@@ -40,5 +40,6 @@ Public Interface IGardetro_Death_Dil
     Property D_Grafeio_Phone()
     ReadOnly Property D_EpagDescr_IsNull() As Boolean
     Property D_EpagDescr()
+    ReadOnly Property D_FullName() As String
 
 End Interface

@@ -100,10 +100,9 @@ Public Class Grammar
         ' VB string equality treats Nothing as "", so a Nothing word is also returned as is.
         If word = "" Then Return word
 
-        ' Keys are tried in the Hashtable's enumeration order, not the order they were added, and
-        ' the first key the word ends with wins. Overlapping keys such as "ν" and "ων", or "ές"
-        ' and "λές", depend on that order.
-        For Each key In endings.Keys
+        ' Keys are tried longest first, so of overlapping keys such as "ν" and "ων", or "ές" and
+        ' "λές", the longer one wins.
+        For Each key In endings.Keys.Cast(Of String)().OrderByDescending(Function(k) k.Length)
             ' The match is case-sensitive, which is why upper-case endings are separate keys.
             If word.EndsWith(key) Then
                 ' The matched ending is cut off and its replacement appended, e.g. "δρόμος" with
