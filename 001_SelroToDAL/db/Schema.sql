@@ -646,13 +646,13 @@ CREATE TABLE Gardetro_ID_TOMOS (
 GO
 
 -- Signature texts. Only rows with S_Allow_Delete = 1 can be deleted; AddSqlTorlafen_Signatures does not set
--- S_Allow_Delete.
+-- S_Allow_Delete, so a signature added there gets the default and can be deleted.
 CREATE TABLE Torlafen_Signatures (
     S_ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     S_Title nvarchar(50) NULL,
     S_Text ntext NULL,
     S_Order int NULL,
-    S_Allow_Delete bit NULL
+    S_Allow_Delete bit NULL DEFAULT 1
 )
 GO
 
@@ -664,8 +664,7 @@ CREATE TABLE Gardetro_Pic (
 )
 GO
 
--- Postal addresses, written by DataProviderSql.2. AddrRoad.SelectStatement reads them as elataaddress (a view
--- below).
+-- Postal addresses, written by DataProviderSql.2 and read through AddrRoad.SelectStatement.
 CREATE TABLE Torlafen_EltaAddress (
     Addr_ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     street nvarchar(255) NULL,
@@ -1118,13 +1117,6 @@ FROM Gardetro_Death D
     LEFT JOIN SelroTo SO ON D.Stat_Death_OtaID = SO.OtaID
     LEFT JOIN Torlafen_Nomos SN ON SO.NomosID = SN.NomosID
     CROSS JOIN SelroTo_Params P
-GO
-
--- The read side of the postal addresses: AddrRoad.SelectStatement reads elataaddress while DataProviderSql.2
--- writes Torlafen_EltaAddress, so this view shows the written rows.
-CREATE VIEW elataaddress AS
-SELECT Addr_ID, street, no, zip, area, nomos, perif
-FROM Torlafen_EltaAddress
 GO
 
 -- ====================================================================================================

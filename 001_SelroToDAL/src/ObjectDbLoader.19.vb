@@ -43,6 +43,7 @@ Partial Public Class ObjectDbLoader
             Else
                 LoadTorlafen_SignaturesFromDb.S_Order = Convert.ToInt32(dr("S_Order"))
             End If
+            If dr("S_Allow_Delete") IsNot DBNull.Value Then LoadTorlafen_SignaturesFromDb.S_Allow_Delete = Convert.ToBoolean(dr("S_Allow_Delete"))
         End If
         ' Clean up
         dr.Close()
@@ -83,6 +84,7 @@ Partial Public Class ObjectDbLoader
             Else
                 tmp.S_Order = Convert.ToInt32(dr("S_Order"))
             End If
+            If dr("S_Allow_Delete") IsNot DBNull.Value Then tmp.S_Allow_Delete = Convert.ToBoolean(dr("S_Allow_Delete"))
             LoadAllTorlafen_SignaturesFromDb.Add(tmp)
         Loop
         ' Clean up
@@ -148,6 +150,7 @@ Partial Public Class ObjectDbLoader
             Else
                 tmp.S_Order = Convert.ToInt32(dr("S_Order"))
             End If
+            If dr("S_Allow_Delete") IsNot DBNull.Value Then tmp.S_Allow_Delete = Convert.ToBoolean(dr("S_Allow_Delete"))
             LoadAllTorlafen_SignaturesFromDb.Add(tmp)
         Loop
         ' Clean up

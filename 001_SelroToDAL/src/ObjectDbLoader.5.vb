@@ -502,7 +502,7 @@ Partial Public Class ObjectDbLoader
 #Region "Torlafen_EltaAddress"
     ''' <summary>
     ''' Returns an empty AddrRoad when no Addr_ID matches. Every text field reads as an empty string
-    ''' when its column is DBNull.
+    ''' when its column is DBNull; a missing or empty zip stays Nothing.
     ''' </summary>
     Public Shared Function LoadTorlafen_EltaAddressFromDb(ByVal Addr_ID As Long) As AddrRoad
         Dim oConnection As SqlConnection = GetNewConnection()
@@ -524,7 +524,7 @@ Partial Public Class ObjectDbLoader
             oAddress.Addr_ID = Convert.ToInt32(oDataReader("Addr_ID"))
             oAddress.street = "" & oDataReader("street")
             oAddress.no = "" & oDataReader("no")
-            oAddress.zip = "" & oDataReader("zip")
+            If "" & oDataReader("zip") <> "" Then oAddress.zip = oDataReader("zip")
             oAddress.area = "" & oDataReader("area")
             oAddress.nomos = "" & oDataReader("nomos")
             oAddress.perif = "" & oDataReader("perif")
@@ -562,7 +562,7 @@ Partial Public Class ObjectDbLoader
             oAddress.Addr_ID = Convert.ToInt32(oDataReader("Addr_ID"))
             oAddress.street = "" & oDataReader("street")
             oAddress.no = "" & oDataReader("no")
-            oAddress.zip = "" & oDataReader("zip")
+            If "" & oDataReader("zip") <> "" Then oAddress.zip = oDataReader("zip")
             oAddress.area = "" & oDataReader("area")
             oAddress.nomos = "" & oDataReader("nomos")
             oAddress.perif = "" & oDataReader("perif")
@@ -642,7 +642,7 @@ Partial Public Class ObjectDbLoader
             oAddress.Addr_ID = Convert.ToInt32(oDataReader("Addr_ID"))
             oAddress.street = "" & oDataReader("street")
             oAddress.no = "" & oDataReader("no")
-            oAddress.zip = "" & oDataReader("zip")
+            If "" & oDataReader("zip") <> "" Then oAddress.zip = oDataReader("zip")
             oAddress.area = "" & oDataReader("area")
             oAddress.nomos = "" & oDataReader("nomos")
             oAddress.perif = "" & oDataReader("perif")

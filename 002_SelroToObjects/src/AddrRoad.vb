@@ -147,7 +147,7 @@ Public Class AddrRoad
     ' This is used when selectiog values from DB
     Public Shared SelectStatement As String = _
                         " e.Addr_ID, e.street, e.no, e.zip, e.area, " & _
-                        "e.nomos, e.perif from elataaddress e"
+                        "e.nomos, e.perif from Torlafen_EltaAddress e"
 
 End Class
 ''' <summary>
