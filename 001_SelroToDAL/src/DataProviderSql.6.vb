@@ -759,7 +759,7 @@ Partial Public Class DataProviderSql
 
         '-- Child_Weight
         par = New SqlParameter("@Child_Weight", SqlDbType.NVarChar)
-        par.Value = e.Child_Weight
+        par.Value = "" & e.Child_Weight
         sqlCmd.Parameters.Add(par)
 
         '-- Child_IsLegal

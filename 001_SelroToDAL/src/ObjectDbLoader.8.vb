@@ -89,6 +89,7 @@ Partial Public Class ObjectDbLoader
 			If DBNull.Value Is dr("FA_Dim_OtaID") Then item.FA_Dim_OtaID = Nothing Else	item.FA_Dim_OtaID = Convert.ToInt32(dr("FA_Dim_OtaID"))
 			If DBNull.Value Is dr("FA_Dim_DDID") Then item.FA_Dim_DDID = Nothing Else	item.FA_Dim_DDID = Convert.ToInt32(dr("FA_Dim_DDID"))
 			item.FA_Dim_No = "" & dr("FA_Dim_No")
+			item.FA_Dim_OTA_Pre = "" & dr("FA_Dim_OTA_Pre")
 			If DBNull.Value Is dr("FA_BirthDate") Then item.FA_BirthDate = Nothing Else	item.FA_BirthDate = Convert.ToDateTime(dr("FA_BirthDate"))
 			If DBNull.Value Is dr("FA_BirthYear") Then item.FA_BirthYear = Nothing Else	item.FA_BirthYear = Convert.ToInt32(dr("FA_BirthYear"))
 			If DBNull.Value Is dr("FA_EducationID") Then item.FA_EducationID = Nothing Else	item.FA_EducationID = Convert.ToInt32(dr("FA_EducationID"))
@@ -114,6 +115,7 @@ Partial Public Class ObjectDbLoader
 			If DBNull.Value Is dr("MA_Dim_OtaID") Then item.MA_Dim_OtaID = Nothing Else	item.MA_Dim_OtaID = Convert.ToInt32(dr("MA_Dim_OtaID"))
 			If DBNull.Value Is dr("MA_Dim_DDID") Then item.MA_Dim_DDID = Nothing Else	item.MA_Dim_DDID = Convert.ToInt32(dr("MA_Dim_DDID"))
 			item.MA_Dim_No = "" & dr("MA_Dim_No")
+			item.MA_Dim_OTA_Pre = "" & dr("MA_Dim_OTA_Pre")
 			If DBNull.Value Is dr("MA_BirthDate") Then item.MA_BirthDate = Nothing Else	item.MA_BirthDate = Convert.ToDateTime(dr("MA_BirthDate"))
 			If DBNull.Value Is dr("MA_BirthYear") Then item.MA_BirthYear = Nothing Else	item.MA_BirthYear = Convert.ToInt32(dr("MA_BirthYear"))
 			If DBNull.Value Is dr("MA_EducationID") Then item.MA_EducationID = Nothing Else	item.MA_EducationID = Convert.ToInt32(dr("MA_EducationID"))
@@ -181,10 +183,8 @@ Partial Public Class ObjectDbLoader
 			If DBNull.Value Is dr("Parent_WedDate") Then item.Parent_WedDate = Nothing Else	item.Parent_WedDate = Convert.ToDateTime(dr("Parent_WedDate"))
 			If DBNull.Value Is dr("Child_Delivery") Then item.Child_Delivery = Nothing Else	item.Child_Delivery = Convert.ToInt32(dr("Child_Delivery"))
 			If DBNull.Value Is dr("MA_TotalChildren") Then item.MA_TotalChildren = Nothing Else	item.MA_TotalChildren = Convert.ToInt32(dr("MA_TotalChildren"))
-			' The column name starts with the Greek capitals Mu and Alpha, not the Latin M and A,
-			' while the property name uses Latin letters. Retyping the column name in Latin
-			' letters will not match the column returned by the query.
-			If DBNull.Value Is dr("ΜΑ_Ch_Alive") Then item.MA_Ch_Alive = Nothing Else	item.MA_Ch_Alive = Convert.ToInt32(dr("ΜΑ_Ch_Alive"))
+			' The column name is typed in Latin letters, as the query returns it.
+			If DBNull.Value Is dr("MA_Ch_Alive") Then item.MA_Ch_Alive = Nothing Else	item.MA_Ch_Alive = Convert.ToInt32(dr("MA_Ch_Alive"))
 			If DBNull.Value Is dr("MA_Ch_BornDead") Then item.MA_Ch_BornDead = Nothing Else	item.MA_Ch_BornDead = Convert.ToInt32(dr("MA_Ch_BornDead"))
 			If DBNull.Value Is dr("MA_Ch_Dead") Then item.MA_Ch_Dead = Nothing Else	item.MA_Ch_Dead = Convert.ToInt32(dr("MA_Ch_Dead"))
 			item.Preg_duration = "" & dr("Preg_duration")

@@ -827,6 +827,7 @@ Partial Public Class ObjectDbLoader
                 End If
 
                 myItem.FA_Dim_No = "" & sqlRead("FA_Dim_No")
+                myItem.FA_Dim_OTA_Pre = "" & sqlRead("FA_Dim_OTA_Pre")
 
                 If DBNull.Value Is sqlRead("FA_BirthDate") Then
                     myItem.FA_BirthDate = Nothing
@@ -916,6 +917,7 @@ Partial Public Class ObjectDbLoader
                 End If
 
                 myItem.MA_Dim_No = "" & sqlRead("MA_Dim_No")
+                myItem.MA_Dim_OTA_Pre = "" & sqlRead("MA_Dim_OTA_Pre")
 
                 If DBNull.Value Is sqlRead("MA_BirthDate") Then
                     myItem.MA_BirthDate = Nothing
