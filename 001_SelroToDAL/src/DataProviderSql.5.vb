@@ -501,7 +501,7 @@ Partial Public Class DataProviderSql
             .Parameters.Add(_par)
 
             _par = New SqlParameter("@Child_Weight", SqlDbType.NVarChar)
-            _par.Value = e.Child_Weight
+            _par.Value = "" & e.Child_Weight
             .Parameters.Add(_par)
 
             _par = New SqlParameter("@Child_IsLegal", SqlDbType.Bit)

@@ -1828,10 +1828,10 @@ Public Class Globals
         "case when qryWedMet1.M_BirthDate is Null Then '' Else convert(varchar(40), qryWedMet1.M_BirthDate, 126) End as GROOM_BIRTHDATE_DT, " & _
         "case when qryWedMet1.F_BirthDate is Null Then '' Else convert(varchar(40), qryWedMet1.F_BirthDate, 126) End as BRIDE_BIRTHDATE_DT, " & _
         "case when qryWedMet1.M_BirthDate is Null then " & _
-        "case when qryWedMet1.M_BirthYear is Null Then '' Else case When qryWedMet1.W_Date is Null Then '' Else datediff(year, qryWedMet1.M_BirthYear, qryWedMet1.W_Date) End End Else " & _
+        "case when qryWedMet1.M_BirthYear is Null Then '' Else case When qryWedMet1.W_Date is Null Then '' Else datepart(year, qryWedMet1.W_Date) - qryWedMet1.M_BirthYear End End Else " & _
         "case when qryWedMet1.W_Date is Null Then '' Else datediff(year, qryWedMet1.M_BirthDate, qryWedMet1.W_Date) End END as GROOM_AGE_NR, " & _
         "case when qryWedMet1.F_BirthDate is Null then " & _
-        "case when qryWedMet1.F_BirthYear is Null Then '' Else case when qryWedMet1.W_Date is Null Then '' Else datediff(year, qryWedMet1.F_BirthYear, qryWedMet1.W_Date) End End Else " & _
+        "case when qryWedMet1.F_BirthYear is Null Then '' Else case when qryWedMet1.W_Date is Null Then '' Else datepart(year, qryWedMet1.W_Date) - qryWedMet1.F_BirthYear End End Else " & _
         "case when qryWedMet1.W_Date is Null Then '' Else datediff(year, qryWedMet1.F_BirthDate, qryWedMet1.W_Date) End END as BRIDE_AGE_NR, " & _
         "isNull(qryWedMet1.F_YpikDescr, '') as BRIDE_NATIONALITY_TX, isNull(sy2.DECED_NATIONALITY_CL, '') as BRIDE_NATIONALITY_CL, " & _
         "isNull(qryWedMet1.M_YpikDescr, '') as GROOM_NATIONALITY_TX, isNull(sy1.DECED_NATIONALITY_CL, '') as GROOM_NATIONALITY_CL, " & _
@@ -1878,7 +1878,7 @@ Public Class Globals
     "cast(datepart(year, qryDeathMet.Dead_BirthDate) as varchar(4)) + '-' + case when len(cast(datepart(month, qryDeathMet.Dead_BirthDate) as varchar(2))) = 1 Then '0' + cast(datepart(month, qryDeathMet.Dead_BirthDate) as varchar(2)) Else cast(datepart(month, qryDeathMet.Dead_BirthDate) as varchar(2)) End + '-' + " & _
     "case when len(cast(datepart(day, qryDeathMet.Dead_BirthDate) as varchar(2))) = 1 Then '0' + cast(datepart(day, qryDeathMet.Dead_BirthDate) as varchar(2)) Else cast(datepart(day, qryDeathMet.Dead_BirthDate) as varchar(2)) End END as DECED_BIRTHDATE_DT, " & _
     "isNull(cast((case when (qryDeathMet.Dead_BirthDate is Null) then " & _
-    "case when qryDeathMet.Death_Date is Null Then '' Else datediff(year, qryDeathMet.Dead_BirthYear, qryDeathMet.Death_Date) End Else " & _
+    "case when qryDeathMet.Death_Date is Null Then '' Else datepart(year, qryDeathMet.Death_Date) - qryDeathMet.Dead_BirthYear End Else " & _
     "case when qryDeathMet.Death_Date is Null Then '' Else datediff(year, qryDeathMet.Dead_BirthDate, qryDeathMet.Death_Date) End END) as varchar(5)), '') as AGE, " & _
     "case when qryDeathMet.Dead_BirthDate is not Null then case when isNull(datediff(month, qryDeathMet.Dead_BirthDate, qryDeathMet.Death_Date), 0) > 12 then '0' else case when isNull(datediff(day, qryDeathMet.Dead_BirthDate, qryDeathMet.Death_Date), 0) >= 30 Then isNull(datediff(month, qryDeathMet.Dead_BirthDate, qryDeathMet.Death_Date), 0) Else '0' End End Else '0' End as AGE_MONTHS_NR, " & _
     "case when qryDeathMet.Dead_BirthDate is not Null then case when isNull(datediff(day, qryDeathMet.Dead_BirthDate, qryDeathMet.Death_Date), 0) > 24 then '0' else isNull(datediff(day, qryDeathMet.Dead_BirthDate, qryDeathMet.Death_Date), 0) End Else '0' End as AGE_DAYS_NR, " & _

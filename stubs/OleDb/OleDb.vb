@@ -27,6 +27,8 @@ Namespace System.Data.OleDb
         Public Sub Open()
             Dim b As New DbConnectionStringBuilder With {.ConnectionString = ConnectionString}
             Dim file As String = CStr(b("Data Source"))
+            ' As Jet: a folder that does not exist gives "not a valid path", a missing file "Could not find file".
+            If file <> "" AndAlso Not IO.Directory.Exists(IO.Path.GetDirectoryName(IO.Path.GetFullPath(file))) Then Throw New IO.DirectoryNotFoundException("'" & file & "' is not a valid path.  Make sure that the path name is spelled correctly and that you are connected to the server on which the file resides.")
             If Not IO.File.Exists(file) Then Throw New IO.FileNotFoundException("Could not find file '" & file & "'.", file)
             Inner.ConnectionString = "Database=" & file
             Inner.Open()
