@@ -718,8 +718,7 @@ GO
 -- Prefectural authorities (Tables_Var.ListNomarxia).
 CREATE TABLE Torlafen_Nomarxia (
     NomarxID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    NomarxDescr nvarchar(50) NULL,
-    NomosID int NULL
+    NomarxDescr nvarchar(50) NULL
 )
 GO
 

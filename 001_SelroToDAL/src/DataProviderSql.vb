@@ -570,7 +570,7 @@ Partial Public Class DataProviderSql
 
         cmd.Connection = con
 
-        cmd.CommandText = "UPDATE " & Tables_Var.ListNomarxia & " SET " & Tables_Var.NomarxDescr & "=@NomarxDescr, NomosID=@NomosID WHERE " & Tables_Var.NomarxID & "=@NomarxID"
+        cmd.CommandText = "UPDATE " & Tables_Var.ListNomarxia & " SET " & Tables_Var.NomarxDescr & "=@NomarxDescr WHERE " & Tables_Var.NomarxID & "=@NomarxID"
 
         Dim param As SqlParameter
 

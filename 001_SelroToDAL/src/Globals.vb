@@ -722,6 +722,7 @@ Public Class Globals
                 ds.Dispose()
                 da.Dispose()
                 cn.Dispose()
+                Return True
             End If
         Catch ex As Exception
             Console.WriteLine(ex.Message)

@@ -161,6 +161,12 @@ Partial Public Class ObjectDbLoader
                 Else
                     o.DimFyloID = Convert.ToInt32(dr("DimFyloID"))
                 End If
+                o.DimFyloDescr = "" & dr("FyloDescr")
+                If DBNull.Value Is dr("DimStatusID") Then
+                    o.DimStatusID = Nothing
+                Else
+                    o.DimStatusID = Convert.ToInt32(dr("DimStatusID"))
+                End If
 
                 If DBNull.Value Is dr("DimOikogStatID") Then
                     o.DimOikogStatID = Nothing
@@ -378,6 +384,12 @@ Partial Public Class ObjectDbLoader
                     o.DimFyloID = Nothing
                 Else
                     o.DimFyloID = Convert.ToInt32(dr("DimFyloID"))
+                End If
+                o.DimFyloDescr = "" & dr("FyloDescr")
+                If DBNull.Value Is dr("DimStatusID") Then
+                    o.DimStatusID = Nothing
+                Else
+                    o.DimStatusID = Convert.ToInt32(dr("DimStatusID"))
                 End If
 
                 If DBNull.Value Is dr("DimOikogStatID") Then

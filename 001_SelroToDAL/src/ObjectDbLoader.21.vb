@@ -187,6 +187,12 @@ Partial Public Class ObjectDbLoader
                 Else
                     Dim_.DimFyloID = Convert.ToInt32(Reader("DimFyloID"))
                 End If
+                Dim_.DimFyloDescr = "" & Reader("FyloDescr")
+                If Reader("DimStatusID") Is DBNull.Value Then
+                    Dim_.DimStatusID = Nothing
+                Else
+                    Dim_.DimStatusID = Convert.ToInt32(Reader("DimStatusID"))
+                End If
 
                 If Reader("DimOikogStatID") Is DBNull.Value Then
                     Dim_.DimOikogStatID = Nothing
