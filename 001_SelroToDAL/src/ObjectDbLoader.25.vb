@@ -145,6 +145,8 @@ Partial Public Class ObjectDbLoader
 
     If Not pSS_Location = "" Then where_clause += " AND SS_Location LIKE @pSS_Location" : l_Params.Add(New SqlParameter("@pSS_Location", pSS_Location.Replace("*", "%") & "%"))
     If Not pSST_Edra = "" Then where_clause += " AND SST_Edra LIKE @pSST_Edra" : l_Params.Add(New SqlParameter("@pSST_Edra", pSST_Edra.Replace("*", "%") & "%"))
+    If Not pSST_FName = "" Then where_clause += " AND T1.SST_FName LIKE @pSST_FName" : l_Params.Add(New SqlParameter("@pSST_FName", pSST_FName.Replace("*", "%") & "%"))
+    If Not pSST_LName = "" Then where_clause += " AND T1.SST_LName LIKE @pSST_LName" : l_Params.Add(New SqlParameter("@pSST_LName", pSST_LName.Replace("*", "%") & "%"))
     If Not pSS_ChildLName = "" Then where_clause += " AND T1.SS_ChildLName LIKE @pSS_ChildLName" : _
     l_Params.Add(New SqlParameter("@pSS_ChildLName", pSS_ChildLName.Replace("*", "%") & "%"))
     If Not pSS_SPraxi = "" Then where_clause += " AND T1.SS_SPraxi Like @pSS_SPraxi" : l_Params.Add(New SqlParameter("@pSS_SPraxi", pSS_SPraxi.Replace("*", "%")))
@@ -253,6 +255,8 @@ Partial Public Class ObjectDbLoader
       Catch ex As Exception
       End Try
     End If
+    If Not pDiv_Praxi = "" Then where_clause += " AND T1.Div_Praxi LIKE @pDiv_Praxi" : l_Params.Add(New SqlParameter("@pDiv_Praxi", pDiv_Praxi.Replace("*", "%") & "%"))
+    If Not pDiv_Typos = "" Then where_clause += " AND T1.Div_Typos=@pDiv_Typos" : l_Params.Add(New SqlParameter("@pDiv_Typos", pDiv_Typos))
 
     If Not pM_EpagDescr = "" Then where_clause += " AND M_EpagDescr LIKE @pM_EpagDescr" : l_Params.Add(New SqlParameter("@pM_EpagDescr", pM_EpagDescr.Replace("*", "%") & "%"))
     If Not pM_ThriskDescr = "" Then where_clause += " AND M_ThriskDescr LIKE @pM_ThriskDescr" : l_Params.Add(New SqlParameter("@pM_ThriskDescr", pM_ThriskDescr.Replace("*", "%") & "%"))
