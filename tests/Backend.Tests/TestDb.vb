@@ -4,19 +4,25 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Each test starts from a new SQLite file made from Schema.sql (one batch per GO) through the
-''' SqlClient stand-in, with Globals.ConString pointing at it.
+''' SqlClient stand-in, with Globals.ConString pointing at it. The schema is run once; later files
+''' are copies of the first, made before any test has written to it.
 ''' </summary>
 Public Module TestDb
+
+    Private Template As String
 
     Public Function Fresh(Optional withSchema As Boolean = True) As String
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "backend-tests", Guid.NewGuid().ToString("N") & ".db")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
         Globals.ConString = "Server=localhost;Database=" & file & ";User ID=sa;Password=unused"
-        If withSchema Then
+        If withSchema AndAlso Template Is Nothing Then
             Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(AppContext.BaseDirectory, "db", "Schema.sql"))
             For Each batch As String In Regex.Split(schema, "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
                 If batch.Trim() <> "" Then Globals.SetDataSet(batch)
             Next
+            Template = file
+        ElseIf withSchema Then
+            IO.File.Copy(Template, file)
         End If
         Return file
     End Function
