@@ -164,6 +164,7 @@ Partial Public Class DataProviderSql
             cn.Close()
             cn.Dispose()
         End Try
+        Return e.AppID
     End Function
 
     Public Shared Sub UpdateSqlApplication(ByVal e As Application)

@@ -170,7 +170,7 @@ Partial Public Class DataProviderSql
         Dim cn As SqlConnection = GetNewConnection()
         Dim cmd As New SqlCommand
         cmd.Connection = cn
-        cmd.CommandText = "UPDATE Torlafen_UserRole SET  WHERE  UserID=@UserID AND  RoleID=@RoleID"
+        cmd.CommandText = "UPDATE Torlafen_UserRole SET UserID=@UserID WHERE  UserID=@UserID AND  RoleID=@RoleID"
         Dim p As SqlParameter
         p = New SqlParameter("@UserID", SqlDbType.Decimal)
         p.Value = e.UserID
@@ -446,7 +446,7 @@ Partial Public Class DataProviderSql
         Dim cn As SqlConnection = GetNewConnection()
         Dim cmd As New SqlCommand
         cmd.Connection = cn
-        cmd.CommandText = "UPDATE Torlafen_UserRight SET  WHERE  RoleID=@RoleID AND  ActionID=@ActionID"
+        cmd.CommandText = "UPDATE Torlafen_UserRight SET RoleID=@RoleID WHERE  RoleID=@RoleID AND  ActionID=@ActionID"
         Dim p As SqlParameter
         p = New SqlParameter("@RoleID", SqlDbType.Decimal)
         p.Value = e.RoleID

@@ -42,6 +42,10 @@ Public Class Globals
     Public Shared Dim_OTADescr As String
     Public Shared Dim_OTA_NomosDescr As String
 
+    ' Asc and Chr on non-ASCII text need the legacy (Windows) code pages.
+    Shared Sub New()
+        System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance)
+    End Sub
     Public Shared Function Load_Count_fromSettings(ByVal pPraxi As String, ByVal pType As String) As String
         Dim xmlDoc As New XmlDocument
         xmlDoc.XmlResolver = Nothing

@@ -490,9 +490,9 @@ Partial Public Class ObjectDbLoader
             If reader.Read() Then
                 oAppUser = New AppUser
                 oAppUser.UserID = Convert.ToInt32(reader("UserID"))
-                ' decrypt the stored (encrypted password, to display it in plain text format)
+                ' the old form stored is the hex of the typed password, so that is the plain text
                 If Not (InStr(CType(reader("UserPass"), String), "#") = 0) Then
-                    oAppUser.UserPass = "" & Globals.DecryptText(CType(reader("UserPass"), String))
+                    oAppUser.UserPass = "" & pUserPass
                 Else
                     oAppUser.UserPass = "" & reader("UserPass")
                 End If

@@ -800,8 +800,8 @@ Partial Public Class ObjectDbLoader
 
     ''' <summary>
     ''' Both keys must match, and only the first row read is used. With no match, a new, unfilled
-    ''' UserRole is returned. UserID carries the T1 prefix, so UserRole.SelectStatement must give a
-    ''' table the alias T1.
+    ''' UserRole is returned. UserID and RoleID carry the T1 prefix, so UserRole.SelectStatement must
+    ''' give a table the alias T1.
     ''' </summary>
     Public Shared Function LoadUserRoleFromDb(ByVal UserID As Long, ByVal RoleID As Long) As Objects.UserRole
 
@@ -814,7 +814,7 @@ Partial Public Class ObjectDbLoader
                 "SELECT " & UserRole.SelectStatement & " " & _
                 "WHERE " & _
                 " T1.UserID=@UserID AND " & _
-                " RoleID=@RoleID", cn)
+                " T1.RoleID=@RoleID", cn)
 
         Dim param As SqlClient.SqlParameter
         param = New SqlClient.SqlParameter("@UserID", SqlDbType.Decimal)
