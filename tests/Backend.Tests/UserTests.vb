@@ -237,6 +237,16 @@ Public Class UserTests
         Assert.Equal(0, ObjectDbLoader.LoadActionsForUser(user + 1).Count)
     End Sub
 
+    <Fact>
+    Public Sub LoadersGiveAnUnfilledObjectForAMissingKey()
+        Assert.True(ObjectDbLoader.LoadAppUserFromDb(99).UserID_IsNull)
+        Assert.True(ObjectDbLoader.LoadApplicationFromDb(99).AppID_IsNull)
+        Assert.True(ObjectDbLoader.LoadRoleFromDb(99).RoleID_IsNull)
+        Assert.True(ObjectDbLoader.LoadUserRoleFromDb(99, 99).UserID_IsNull)
+        Assert.True(ObjectDbLoader.LoadActionFromDb(99).ActionID_IsNull)
+        Assert.True(ObjectDbLoader.LoadUserRightFromDb(99, 99).RoleID_IsNull)
+    End Sub
+
     ' ---------------- audit trail, pictures, connection strings, licence ----------------
 
     <Fact>
