@@ -1144,19 +1144,11 @@ GO
 INSERT INTO SelroTo_Params (TorlafenKeys) VALUES (0)
 GO
 
--- Seed (jobs: Globals.Check_Tomos_Type, Fill_TomosTable with ConvertTomos_ToString/ConvertTomos_ToInteger,
--- DataProviderSql.Update_Gardetro_Id_Tomos): no code inserts volume rows, Check_Tomos_Type reads the first row
--- (and fails on an empty table), and the conversions need a row per volume. Volumes 1 to 10, shown in
--- Arabic numerals (Check_Tomos_Type then returns 1); Update_Gardetro_Id_Tomos switches the display column.
+-- Seed (job: the volume-number style, Update_Gardetro_Id_Tomos, Check_Tomos_Type, Fill_TomosTable,
+-- ConvertTomos_ToString/ConvertTomos_ToInteger): no code inserts volume rows, Check_Tomos_Type reads the first
+-- row (and fails on an empty table), and a conversion needs a row for its volume. Two volumes, shown in Arabic
+-- numerals (Check_Tomos_Type then returns 1); Update_Gardetro_Id_Tomos switches the display column.
 INSERT INTO Gardetro_ID_TOMOS (id_tom, id_tomos_txt, id_arabic, id_greek, id_latinika) VALUES
     (1, N'1', N'1', N'Α', N'I'),
-    (2, N'2', N'2', N'Β', N'II'),
-    (3, N'3', N'3', N'Γ', N'III'),
-    (4, N'4', N'4', N'Δ', N'IV'),
-    (5, N'5', N'5', N'Ε', N'V'),
-    (6, N'6', N'6', N'ΣΤ', N'VI'),
-    (7, N'7', N'7', N'Ζ', N'VII'),
-    (8, N'8', N'8', N'Η', N'VIII'),
-    (9, N'9', N'9', N'Θ', N'IX'),
-    (10, N'10', N'10', N'Ι', N'X')
+    (2, N'2', N'2', N'Β', N'II')
 GO

@@ -466,7 +466,7 @@ Partial Public Class DataProviderSql
         cmd.Parameters.Add(prm)
 
         prm = New SqlParameter("@MetOrder", SqlDbType.Decimal)
-        prm.Value = "" & e.MetOrder
+        If e.MetOrder_IsNull Then prm.Value = DBNull.Value Else prm.Value = e.MetOrder
         cmd.Parameters.Add(prm)
 
         prm = New SqlParameter("@MetDate", SqlDbType.DateTime)

@@ -376,7 +376,7 @@ Partial Public Class ObjectDbLoader
             End If
             res.MetID = "" & sqlReader("MetID")
             res.MetText = "" & sqlReader("MetText")
-            res.MetOrder = "" & sqlReader("MetOrder")
+            If DBNull.Value Is sqlReader("MetOrder") Then res.MetOrder = Nothing Else res.MetOrder = Convert.ToInt32(sqlReader("MetOrder"))
             ' A NULL MetDate is stored as Nothing.
             If DBNull.Value Is sqlReader("MetDate") Then
                 res.MetDate = Nothing
@@ -444,7 +444,7 @@ Partial Public Class ObjectDbLoader
             End If
             obj.MetID = "" & sqlReader("MetID")
             obj.MetText = "" & sqlReader("MetText")
-            obj.MetOrder = "" & sqlReader("MetOrder")
+            If DBNull.Value Is sqlReader("MetOrder") Then obj.MetOrder = Nothing Else obj.MetOrder = Convert.ToInt32(sqlReader("MetOrder"))
             If DBNull.Value Is sqlReader("MetDate") Then
                 obj.MetDate = Nothing
             Else
@@ -506,12 +506,12 @@ Partial Public Class ObjectDbLoader
             sqlParams.Add(New SqlParameter("@pSSID", pSSID))
         End If
         If pMetID <> "" Then
-            sWhere += " AND GenMetID LIKE @pMetID"
+            sWhere += " AND T1.MetID LIKE @pMetID"
             ' For example, "12*" becomes "12%%", which matches every value starting with "12".
             sqlParams.Add(New SqlParameter("@pMetID", pMetID.Replace("*", "%") & "%"))
         End If
         If pMetText <> "" Then
-            sWhere += " AND MetText LIKE @pMetText"
+            sWhere += " AND T1.MetText LIKE @pMetText"
             sqlParams.Add(New SqlParameter("@pMetText", pMetText.Replace("*", "%") & "%"))
         End If
         If pMetType <> "" Then
@@ -558,7 +558,7 @@ Partial Public Class ObjectDbLoader
             End If
             obj.MetID = "" & sqlReader("MetID")
             obj.MetText = "" & sqlReader("MetText")
-            obj.MetOrder = "" & sqlReader("MetOrder")
+            If DBNull.Value Is sqlReader("MetOrder") Then obj.MetOrder = Nothing Else obj.MetOrder = Convert.ToInt32(sqlReader("MetOrder"))
             If DBNull.Value Is sqlReader("MetDate") Then
                 obj.MetDate = Nothing
             Else

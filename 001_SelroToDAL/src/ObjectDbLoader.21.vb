@@ -427,6 +427,7 @@ Partial Public Class ObjectDbLoader
             ' The lookup columns DDDescr and OTADescr map to differently named properties.
             ' Select_Statement must expose exactly these names.
             _Gardetro_BookEkth.Gardetro_EkthDilousDD_Descr = "" & Reader("DDDescr")
+            _Gardetro_BookEkth.OTA_DDDescr = "" & Reader("OTA_DDDescr")
 
             If Reader("Gardetro_EkthDilousDDID") Is DBNull.Value Then
                 _Gardetro_BookEkth.Gardetro_EkthDilousDDID = Nothing

@@ -94,6 +94,7 @@ Partial Public Class ObjectDbLoader
             ' The source column is DDDescr, not a name derived from the property, so it must stay
             ' in step with the alias in Select_Statement.
             object_.Gardetro_EkthDilousDD_Descr = "" & mDbDataReader("DDDescr")
+            object_.OTA_DDDescr = "" & mDbDataReader("OTA_DDDescr")
             If DBNull.Value Is mDbDataReader("Gardetro_EkthDilousDDID") Then
                 object_.Gardetro_EkthDilousDDID = Nothing
             Else
@@ -274,6 +275,7 @@ Partial Public Class ObjectDbLoader
 
             object_.Gardetro_EkthDilousArxiADT = "" & mDbDataReader("Gardetro_EkthDilousArxiADT")
             object_.Gardetro_EkthDilousDD_Descr = "" & mDbDataReader("DDDescr")
+            object_.OTA_DDDescr = "" & mDbDataReader("OTA_DDDescr")
             If DBNull.Value Is mDbDataReader("Gardetro_EkthDilousDDID") Then
                 object_.Gardetro_EkthDilousDDID = Nothing
             Else

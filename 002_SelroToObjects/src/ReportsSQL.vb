@@ -39,9 +39,8 @@ Imports SelroTo.Interfaces
     ''' <summary>
     ''' All lookups are left outer joins, so every book row comes back even when its category, job,
     ''' registrar, OTA or DD row is missing; those looked-up columns are then null. D1 and D2 read
-    ''' the same DD table and both return a column named DDDescr. The first is joined on
-    ''' Gardetro_EkthDilousDDID and the second on ID_OTADD_ID, so a reader must tell them apart by
-    ''' position.
+    ''' the same DD table: D1, joined on Gardetro_EkthDilousDDID, returns DDDescr, and D2, joined on
+    ''' ID_OTADD_ID, returns it as OTA_DDDescr.
     ''' </summary>
     Public Shared Select_Statement As String
     ''' <summary>
@@ -87,7 +86,7 @@ Imports SelroTo.Interfaces
             "L.LixiarxosName, " & _
             "O.OtaDescr, " & _
             "D1.DDDescr, " & _
-            "D2.DDDescr" & _
+            "D2.DDDescr AS OTA_DDDescr" & _
         " from Gardetro_BookEkth as B" & _
          " left outer join Gardetro_EkthCat as C" & _
          " on B.Gardetro_EkthKatigID = C.EkthCat_ID" & _
@@ -629,8 +628,7 @@ Imports SelroTo.Interfaces
     End Property
 
     ''' <summary>
-    ''' No column of the select text carries this name. The description joined on ID_OTADD_ID comes
-    ''' back as the second DDDescr column.
+    ''' The description joined on ID_OTADD_ID, which the select text returns under this name.
     ''' </summary>
     Public Property OTA_DDDescr() As Object Implements IGardetro_BookEkth.OTA_DDDescr
         Get
