@@ -4,8 +4,8 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Each test starts from a new SQLite file made from Schema.sql (one batch per GO) through the
-''' SqlClient stand-in, with Globals.ConString pointing at it. The schema is run once; later files
-''' are copies of the first, made before any test has written to it.
+''' SqlClient stand-in, with Globals.ConString pointing at it. The schema is run once, into a file
+''' that no test writes to; each test gets a copy of it.
 ''' </summary>
 Public Module TestDb
 
@@ -21,6 +21,7 @@ Public Module TestDb
                 If batch.Trim() <> "" Then Globals.SetDataSet(batch)
             Next
             Template = file
+            Return Fresh()
         ElseIf withSchema Then
             IO.File.Copy(Template, file)
         End If
