@@ -208,7 +208,7 @@ Namespace System.Data.SqlClient
             Next
         End Sub
 
-        ''' <summary>The end (exclusive) of the operand that starts at i, or the start of the one that ends at i.</summary>
+        ''' <summary>The last token of the operand that starts at i, or (backward) the first token of the one that ends at i.</summary>
         Private Function Operand(t As List(Of String), i As Integer, forward As Boolean) As Integer
             If i < 0 OrElse i >= t.Count Then Return i
             Dim w As String = Tok(t, i)
@@ -435,7 +435,8 @@ Namespace System.Data.SqlClient
             Return GetType(String)
         End Function
 
-        ''' <summary>A stored value read back as the declared type.</summary>
+        ''' <summary>A stored value read back as the declared type; a whole number of an expression column
+        ''' comes back as Integer where it fits, as SQL Server's int.</summary>
         Friend Function Typed(raw As Object, type As Type) As Object
             If type Is Nothing AndAlso TypeOf raw Is Long AndAlso CLng(raw) >= Integer.MinValue AndAlso CLng(raw) <= Integer.MaxValue Then Return CInt(raw)
             If type Is Nothing OrElse TypeOf raw Is DBNull OrElse raw.GetType() Is type Then Return raw
