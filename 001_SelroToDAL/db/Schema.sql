@@ -1135,6 +1135,15 @@ GO
 INSERT INTO SelroTo_Params (TorlafenKeys) VALUES (0)
 GO
 
+-- Seed (job: the municipal-registry link, Globals.Get_Dimotologio_OTA_info): it stores the registry's
+-- municipality through DataProviderSql.UpdateSqlDefaultValue_ByValName, which only updates rows that exist,
+-- and no code inserts them.
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES
+    (3, N'Dim_OTAID', N''),
+    (3, N'Dim_OTADescr', N''),
+    (3, N'Dim_OTA_NomosDescr', N'')
+GO
+
 -- Seed (job: the volume-number style, Update_Gardetro_Id_Tomos, Check_Tomos_Type, Fill_TomosTable,
 -- ConvertTomos_ToString/ConvertTomos_ToInteger): no code inserts volume rows, Check_Tomos_Type reads the first
 -- row (and fails on an empty table), and a conversion needs a row for its volume. Two volumes, shown in Arabic

@@ -113,7 +113,7 @@ Partial Public Class ObjectDbLoader
 
         If pDilD_Time <> "" Then
             Try
-                sqlWhereClause &= " AND DilD_Time ='" & Convert.ToDateTime(pDilD_Time).ToString("yyyy-MM-dd") & "'"
+                sqlWhereClause &= " AND convert(varchar(8), DilD_Time, 8) ='" & Convert.ToDateTime(pDilD_Time).ToString("HH:mm:ss") & "'"
             Catch ex As Exception
             End Try
         End If
@@ -343,7 +343,7 @@ Partial Public Class ObjectDbLoader
         End If
         If pDeath_Time <> "" Then
             Try
-                sqlWhereClause &= " AND Death_Time ='" & Convert.ToDateTime(pDeath_Time).ToString("yyyy-MM-dd") & "'"
+                sqlWhereClause &= " AND convert(varchar(8), Death_Time, 8) ='" & Convert.ToDateTime(pDeath_Time).ToString("HH:mm:ss") & "'"
             Catch ex As Exception
             End Try
         End If

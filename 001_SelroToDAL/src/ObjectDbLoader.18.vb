@@ -184,7 +184,7 @@ Partial Public Class ObjectDbLoader
         End If
         If pDilW_Time <> "" Then
             Try
-                strWhere = strWhere & " AND DilW_Time ='" & Convert.ToDateTime(pDilW_Time).ToString("yyyy-MM-dd") & "'"
+                strWhere = strWhere & " AND convert(varchar(8), DilW_Time, 8) ='" & Convert.ToDateTime(pDilW_Time).ToString("HH:mm:ss") & "'"
             Catch e As Exception
             End Try
         End If
@@ -195,7 +195,7 @@ Partial Public Class ObjectDbLoader
         If pW_Place <> "" Then strWhere = strWhere & " AND W_Place LIKE " & AddGardetro_WedParam(oParams, pW_Place.Replace("*", "%") & "%")
         If pW_Time <> "" Then
             Try
-                strWhere = strWhere & " AND W_Time ='" & Convert.ToDateTime(pW_Time).ToString("yyyy-MM-dd") & "'"
+                strWhere = strWhere & " AND convert(varchar(8), W_Time, 8) ='" & Convert.ToDateTime(pW_Time).ToString("HH:mm:ss") & "'"
             Catch e As Exception
             End Try
         End If

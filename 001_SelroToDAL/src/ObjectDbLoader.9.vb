@@ -62,7 +62,7 @@ Partial Public Class ObjectDbLoader
 
         If pHasMetavoles <> "" Then
             If pHasMetavoles = 1 Then
-                sqlWhere = "inner join Gardetro_M2M_Met as met on T1.GenID = met.GenID WHERE 1=1"
+                sqlWhere = "WHERE 1=1 AND T1.GenID in (select GenID from Gardetro_M2M_Met)"
             Else
                 sqlWhere = "WHERE 1=1 AND T1.GenID not in (select GenID from Gardetro_M2M_Met where GenID is not Null)"
             End If
@@ -157,7 +157,7 @@ Partial Public Class ObjectDbLoader
 
         If pBirth_Time <> "" Then
             Try
-                sqlWhere &= " AND T1.Birth_Time ='" & Convert.ToDateTime(pBirth_Time).ToString("yyyy-MM-dd") & "'"
+                sqlWhere &= " AND convert(varchar(8), T1.Birth_Time, 8) ='" & Convert.ToDateTime(pBirth_Time).ToString("HH:mm:ss") & "'"
             Catch ex As Exception
 
             End Try
@@ -620,7 +620,7 @@ Partial Public Class ObjectDbLoader
 
         If pDeath_Time <> "" Then
             Try
-                sqlWhere &= " AND T1.Death_Time ='" & Convert.ToDateTime(pDeath_Time).ToString("yyyy-MM-dd") & "'"
+                sqlWhere &= " AND convert(varchar(8), T1.Death_Time, 8) ='" & Convert.ToDateTime(pDeath_Time).ToString("HH:mm:ss") & "'"
             Catch ex As Exception
 
             End Try

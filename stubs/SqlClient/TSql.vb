@@ -394,8 +394,9 @@ Namespace System.Data.SqlClient
             End Select
         End Function
 
-        ''' <summary>LIKE with % and _ as wildcards, without regard to case, Greek letters included.</summary>
+        ''' <summary>LIKE with % and _ as wildcards, without regard to case, Greek letters included, final ς read as σ as the collation reads it.</summary>
         Private Function IsLike(s As String, pattern As String) As Boolean
+            s = s.Replace("ς"c, "σ"c) : pattern = pattern.Replace("ς"c, "σ"c)
             Dim r As Regex = LikeCache.GetOrAdd(pattern, Function(p) New Regex("^" & Regex.Escape(p).Replace("%", ".*").Replace("_", ".") & "$", RegexOptions.IgnoreCase Or RegexOptions.Singleline Or RegexOptions.CultureInvariant))
             Return r.IsMatch(s)
         End Function

@@ -60,10 +60,13 @@ Public Class BirthTests
     <Fact>
     Public Sub OpenABirthWithItsLookups()
         Dim ddid = DataProviderSql.AddSqlDD(New DD With {.DDDescr = "Κηφισιά"})
-        Dim id = DataProviderSql.AddSqlGardetro_Gen(New Gardetro_Gen With {.ID_Etos = 2024, .ID_Tomos = "1", .ID_ArTomos = 1, .ID_OTADD_ID = ddid, .Child_LName = "Νικολάου"})
+        Dim id = DataProviderSql.AddSqlGardetro_Gen(New Gardetro_Gen With {.ID_Etos = 2024, .ID_Tomos = "1", .ID_ArTomos = 1, .ID_OTADD_ID = ddid, .Child_LName = "Νικολάου",
+            .Birth_Time = New DateTime(1900, 1, 1, 14, 30, 0), .Child_Weight = "3,250"})
         Dim g = ObjectDbLoader.LoadGardetro_GenFromDb(id)
         Assert.Equal("Κηφισιά", CStr(g.OTA_DDDescr))
         Assert.Equal("Νικολάου", CStr(g.Child_LName))
+        Assert.Equal(New DateTime(1900, 1, 1, 14, 30, 0), CDate(g.Birth_Time))
+        Assert.Equal("3,250", CStr(g.Child_Weight))
         Assert.Null(ObjectDbLoader.LoadGardetro_GenFromDb(id + 1).GenID)
     End Sub
 
@@ -212,11 +215,26 @@ Public Class BirthTests
         Dim withMet = Birth(1)
         Birth(2)
         DataProviderSql.AddSqlGardetroMet(New GardetroMet With {.GenID = withMet, .MetText = "x"})
+        DataProviderSql.AddSqlGardetroMet(New GardetroMet With {.GenID = withMet, .MetText = "y"})
         Assert.Equal(withMet, CLng(Search(-1, "pHasMetavoles", "1")(0).GenID))
         Assert.Equal(1, Search(-1, "pHasMetavoles", "1").Count)
         Assert.Equal(1, Search(-1, "pHasMetavoles", "0").Count)
         Assert.Equal(1, Search(1).Count)
         Assert.Equal(2, Search(-1, "pFromBirthDate", "not a date").Count)
+    End Sub
+
+    <Fact>
+    Public Sub TheTimeFiltersMatchTheTimeOfDay()
+        Dim early = DataProviderSql.AddSqlGardetro_Gen(New Gardetro_Gen With {.Birth_Time = New DateTime(1900, 1, 1, 14, 30, 0), .Death_Time = New DateTime(1900, 1, 1, 15, 0, 0)})
+        Dim late = DataProviderSql.AddSqlGardetro_Gen(New Gardetro_Gen With {.Birth_Time = New DateTime(2024, 3, 5, 9, 0, 0), .Death_Time = New DateTime(2024, 3, 5, 14, 30, 0)})
+        Assert.Equal(early, CLng(Assert.Single(Search(-1, "pBirth_Time", "14:30").ToArray()).GenID))
+        Assert.Equal(late, CLng(Assert.Single(Search(-1, "pDeath_Time", "14:30").ToArray()).GenID))
+    End Sub
+
+    <Fact>
+    Public Sub ACapitalSurnameEndingInSigmaIsFoundAsTheCollationMatchesIt()
+        Birth(1, lname:="Παπαδόπουλος")
+        Assert.Single(Search(-1, "pChild_LName", "ΠΑΠΑΔΌΠΟΥΛΟΣ").ToArray())
     End Sub
 
     <Fact>

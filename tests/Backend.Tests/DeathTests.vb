@@ -159,6 +159,17 @@ Public Class DeathTests
         Assert.Equal(2, Search("ΠΑΠ", "", "").Count)
     End Sub
 
+    <Fact>
+    Public Sub SearchDeaths_ByTheTimeOfDayOfTheDeathOrTheDeclaration()
+        Dim a As Gardetro_Death = NewDeath(2024, "1", 1, "Α") : a.Death_Time = New DateTime(1900, 1, 1, 14, 30, 0) : a.DilD_Time = New DateTime(1900, 1, 1, 9, 0, 0)
+        Dim b As Gardetro_Death = NewDeath(2024, "1", 2, "Β") : b.Death_Time = New DateTime(2024, 3, 5, 9, 0, 0) : b.DilD_Time = New DateTime(2024, 3, 5, 14, 30, 0)
+        Dim ida As Long = Add(a), idb As Long = Add(b)
+        Dim byDeath As Gardetro_DeathCollection = MarriageTests.Search("LoadAllGardetro_DeathFromDb", -1, "pDeath_Time", "14:30")
+        Assert.Equal(ida, CLng(Assert.Single(byDeath).DeathID))
+        Dim byDeclaration As Gardetro_DeathCollection = MarriageTests.Search("LoadAllGardetro_DeathFromDb", -1, "pDilD_Time", "14:30")
+        Assert.Equal(idb, CLng(Assert.Single(byDeclaration).DeathID))
+    End Sub
+
     ' Job 7
     <Fact>
     Public Sub KeepChildren_AddEditLoadListSearchRemove()

@@ -176,6 +176,17 @@ Public Class MarriageTests
     End Sub
 
     <Fact>
+    Public Sub SearchMarriagesByTheTimeOfDayOfTheWeddingOrTheDeclaration()
+        Dim a As Gardetro_Wed = Wed(1, "Α", Nothing) : a.W_Time = New DateTime(1900, 1, 1, 14, 30, 0) : a.DilW_Time = New DateTime(1900, 1, 1, 9, 0, 0)
+        Dim b As Gardetro_Wed = Wed(2, "Β", Nothing) : b.W_Time = New DateTime(2024, 6, 15, 9, 0, 0) : b.DilW_Time = New DateTime(2024, 6, 15, 14, 30, 0)
+        DataProviderSql.AddSqlGardetro_Wed(a) : DataProviderSql.AddSqlGardetro_Wed(b)
+        Dim byWedding As Gardetro_WedCollection = Search("LoadAllGardetro_WedFromDb", -1, "pW_Time", "14:30")
+        Assert.Equal("Α", CStr(Assert.Single(byWedding).M_LName))
+        Dim byDeclaration As Gardetro_WedCollection = Search("LoadAllGardetro_WedFromDb", -1, "pDilW_Time", "14:30")
+        Assert.Equal("Β", CStr(Assert.Single(byDeclaration).M_LName))
+    End Sub
+
+    <Fact>
     Public Sub KeepTheWeddingPlaces()
         Dim p As New Wed_Place
         p.W_PlaceDescr = "Δημαρχείο"

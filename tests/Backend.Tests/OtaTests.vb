@@ -27,9 +27,6 @@ Public Class OtaTests
         If withParam Then Globals.SetDataSet("INSERT INTO DimParam VALUES (7)")
         Dim reg As String = Globals.ConString
         Globals.ConString = main
-        For Each n As String In {"Dim_OTAID", "Dim_OTADescr", "Dim_OTA_NomosDescr"}
-            Globals.SetDefaultValue(3, n, "-")
-        Next
         Return reg
     End Function
 
@@ -182,7 +179,7 @@ Public Class OtaTests
     Public Sub WhenTheRegistryCannotBeReadTheLinkReportsFailure()
         Globals.Dim_ConString = Registry(False)
         Assert.False(Globals.Get_Dimotologio_OTA_info())
-        Assert.Equal("-", Globals.GetDefaultValue(3, "Dim_OTAID"))
+        Assert.Equal("", Globals.GetDefaultValue(3, "Dim_OTAID"))
         Assert.Null(ObjectDbLoader.LoadAllDimMainFromDb(-1))
         Assert.Null(ObjectDbLoader.LoadDimMain_Syzygos_FromDb("", True))
     End Sub

@@ -27,9 +27,9 @@ Public Class SettingsTests
         DataProviderSql.UpdateSqlDefaultValue(dv)
         Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb("", "3", "", "202*1", -1).Count)
         DataProviderSql.UpdateSqlDefaultValue_ByValName(New DefaultValue With {.DefValueName = "gardetro_etos", .DefValue = "2022"})
-        Assert.Equal("2022", CStr(ObjectDbLoader.LoadAllDefaultValueFromDb(-1)(0).DefValue))
+        Assert.Equal("2022", CStr(ObjectDbLoader.LoadDefaultValueFromDb(id).DefValue))
         DataProviderSql.DeleteSqlDefaultValue(id)
-        Assert.Equal(0, ObjectDbLoader.LoadAllDefaultValueFromDb(-1).Count)
+        Assert.Equal(0, ObjectDbLoader.LoadAllDefaultValueFromDb("", "3", "gardetro_etos", "", -1).Count)
     End Sub
 
     <Fact>
@@ -37,7 +37,7 @@ Public Class SettingsTests
         Assert.True(Globals.SetDefaultValue(3, "gardetro_tomos", "A") > 0)
         Assert.Equal(-1, Globals.SetDefaultValue(3, "gardetro_tomos", "B"))
         Assert.Equal("B", Globals.GetDefaultValue(3, "gardetro_tomos"))
-        Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb(-1).Count)
+        Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb("", "3", "gardetro_tomos", "", -1).Count)
     End Sub
 
     <Fact>
