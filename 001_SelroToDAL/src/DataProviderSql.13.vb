@@ -556,10 +556,10 @@ Partial Public Class DataProviderSql
             sqlComm.Dispose()
         Catch ex As Exception
             Throw ex
+        Finally
+            sqlConn.Close()
+            sqlConn.Dispose()
         End Try
-
-        sqlConn.Close()
-        sqlConn.Dispose()
     End Sub
 
 #Region "Gardetro_EkthCat"
