@@ -120,7 +120,9 @@ Partial Public Class ObjectDbLoader
         If pDIMOS_YPAL <> "" Then cm.Parameters.AddWithValue("@DIMOS_YPAL", pDIMOS_YPAL.Replace("*", "%") & "%")
         If pNOMOS_YPAL <> "" Then cm.Parameters.AddWithValue("@NOMOS_YPAL", pNOMOS_YPAL.Replace("*", "%") & "%")
 
-        Dim dr As SqlDataReader = cm.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
+        Try
+        dr = cm.ExecuteReader()
         Dim Klinikess As New KlinikesCollection()
         While dr.Read()
             Dim oKlinikes As New Klinikes
@@ -137,11 +139,13 @@ Partial Public Class ObjectDbLoader
             oKlinikes.NOMOS_YPAL = "" & dr("NOMOS_YPAL")
             Klinikess.Add(oKlinikes)
         End While
-        dr.Close()
-        cm.Dispose()
-        cn.Close()
-        cn.Dispose()
         Return Klinikess
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
     End Function
 
 #End Region
