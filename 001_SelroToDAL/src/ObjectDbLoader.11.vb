@@ -133,7 +133,14 @@ Partial Public Class ObjectDbLoader
         ' that was appended to sWhere above.
         sqlCmd = New SqlCommand("SELECT " & [sTop] & " " & DefaultValue.SelectStatement & " " & sWhere & " ORDER BY DefValID", conn)
         sqlCmd.Parameters.AddRange(sqlParams.ToArray())
-        sqlReader = sqlCmd.ExecuteReader()
+        Try
+            sqlReader = sqlCmd.ExecuteReader()
+        Catch
+            sqlCmd.Dispose()
+            conn.Close()
+            conn.Dispose()
+            Throw
+        End Try
         res = New DefaultValueCollection
         While sqlReader.Read
             obj = New DefaultValue
@@ -525,7 +532,13 @@ Partial Public Class ObjectDbLoader
         ' The date is parsed with the current culture, and text that is not a date throws
         ' FormatException before any query runs. Only the date part is kept: a value parsed as 5
         ' March 2021 14:30 is sent as '2021-03-05'.
-        If pMetDate <> "" Then sWhere += " AND MetDate = '" & Convert.ToDateTime(pMetDate).ToString("yyyy-MM-dd") & "'"
+        Try
+            If pMetDate <> "" Then sWhere += " AND MetDate = '" & Convert.ToDateTime(pMetDate).ToString("yyyy-MM-dd") & "'"
+        Catch
+            conn.Close()
+            conn.Dispose()
+            Throw
+        End Try
 
         ' The date filter is part of sWhere and has no parameter, so only the LIKE and equality
         ' filters add entries to sqlParams.
