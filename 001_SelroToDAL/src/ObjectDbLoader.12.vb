@@ -13,7 +13,7 @@ Partial Public Class ObjectDbLoader
         ' GetNewConnection must return it already open.
         Dim conn As SqlConnection = Globals.GetNewConnection()
 
-        Dim reader As SqlDataReader
+        Dim reader As SqlDataReader = Nothing
         Dim prm As SqlParameter
         Dim obj As Gardetro_Death = New Gardetro_Death
         ' Only the WHERE clause is appended, so SelectStatement must end with its FROM clause and
@@ -24,6 +24,7 @@ Partial Public Class ObjectDbLoader
         prm = New SqlParameter("@DeathID", SqlDbType.Decimal)
         prm.Value = DeathID
         cmd.Parameters.Add(prm)
+        Try
         reader = cmd.ExecuteReader()
         ' Only the first row is read; any further rows for the same DeathID are ignored.
         If reader.Read Then
@@ -133,11 +134,13 @@ Partial Public Class ObjectDbLoader
             If DBNull.Value Is reader.Item("Stat_Death_OtaKALID") Then obj.Stat_Death_OtaKALID = Nothing Else obj.Stat_Death_OtaKALID = Convert.ToInt32(reader.Item("Stat_Death_OtaKALID"))
             obj.Stat_Death_OtaKALID_Descr = "" & reader.Item("Stat_Death_OtaKALID_Descr")
         End If
-        ' The reader is closed before the connection it reads from.
-        reader.Close()
-        cmd.Dispose()
-        conn.Close()
-        conn.Dispose()
+        Finally
+            ' The reader is closed before the connection it reads from.
+            If reader IsNot Nothing Then reader.Close()
+            cmd.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
         Return obj
     End Function
 
