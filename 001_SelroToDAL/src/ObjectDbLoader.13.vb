@@ -10,7 +10,7 @@ Partial Public Class ObjectDbLoader
     ''' Nothing, when no row matches.
     ''' </summary>
     Public Shared Function LoadAllGardetro_DeathFromDb(ByVal iCount As Integer) As Gardetro_DeathCollection
-        Dim connection As SqlConnection = GetNewConnection()
+        Using connection As SqlConnection = GetNewConnection()
         Dim [sTop] As String = ""
         ' -1 is the only "no limit" value. For example, iCount = 5 gives "SELECT  TOP 5   "
         ' followed by the select statement. Zero yields an empty list. SQL Server rejects TOP with
@@ -21,12 +21,12 @@ Partial Public Class ObjectDbLoader
         ' The "SELECT " keyword is added here, so Gardetro_Death.SelectStatement must begin with its
         ' column list. Every column name read below must match a name that statement returns, or
         ' the reader throws IndexOutOfRangeException.
-        Dim command As SqlCommand = New SqlCommand( _
+        Using command As SqlCommand = New SqlCommand( _
         "SELECT " & [sTop] & " " & Gardetro_Death.SelectStatement, connection)
 
         ' ExecuteReader needs an open connection, so this relies on GetNewConnection returning one
         ' already open.
-        Dim reader As SqlDataReader = command.ExecuteReader()
+        Using reader As SqlDataReader = command.ExecuteReader()
         Dim ObjectCollectionToFill As New Gardetro_DeathCollection
         Dim ObjectToFill As Gardetro_Death
         While reader.Read()
@@ -263,5 +263,8 @@ Partial Public Class ObjectDbLoader
         connection.Close()
         connection.Dispose()
         Return ObjectCollectionToFill
+        End Using
+        End Using
+        End Using
     End Function
 End Class
