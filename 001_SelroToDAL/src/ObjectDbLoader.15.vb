@@ -85,6 +85,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllGardetro_Death_ChildFromDb(ByVal pDChildID As String, ByVal pDeathID As String, ByVal pDChild_Name As String, ByVal pDChild_BirthDate As String, ByVal pDChild_BirthPlace As String, ByVal iCount As Integer) As Gardetro_Death_ChildCollection
         Dim dbConn As SqlClient.SqlConnection = GetNewConnection()
+        Try
         Dim dbCommand As SqlClient.SqlCommand
         Dim iCounts As String = ""
         If iCount <> -1 Then iCounts = " TOP " & iCount & " "
@@ -157,9 +158,11 @@ Partial Public Class ObjectDbLoader
         End While
         myReader.Close()
         dbCommand.Dispose()
+        Return retVal
+        Finally
         dbConn.Close()
         dbConn.Dispose()
-        Return retVal
+        End Try
     End Function
 
 
@@ -272,6 +275,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllGardetro_Death_DilFromDb(ByVal pDil_Death_ID As String, ByVal pD_LName As String, ByVal pD_FName As String, ByVal pD_EpagID As String, ByVal pD_Age As String, ByVal pD_Sex As String, ByVal pD_ADT As String, ByVal pD_ADT_Ekdosi As String, ByVal pD_ADT_Date As String, ByVal pD_AddrRoad As String, ByVal pD_AddrNo As String, ByVal pD_AddrCity As String, ByVal pD_AddrNomos As String, ByVal pD_AddrCountry As String, ByVal pD_Grafeio As String, ByVal iCount As Integer) As Gardetro_Death_DilCollection
         Dim dbConn As SqlClient.SqlConnection = GetNewConnection()
+        Try
         Dim dbCommand As SqlClient.SqlCommand
         Dim iCounts As String = ""
         If iCount <> -1 Then iCounts = " TOP " & iCount & " "
@@ -385,9 +389,11 @@ Partial Public Class ObjectDbLoader
         End While
         myReader.Close()
         dbCommand.Dispose()
+        Return retVal
+        Finally
         dbConn.Close()
         dbConn.Dispose()
-        Return retVal
+        End Try
     End Function
 
 End Class
