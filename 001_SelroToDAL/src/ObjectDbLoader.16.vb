@@ -15,9 +15,10 @@ Partial Public Class ObjectDbLoader
         ' ExecuteReader needs an open connection, and none is opened here, so GetNewConnection
         ' must hand the connection back already open.
         Dim dbConnection As SqlConnection = Globals.GetNewConnection()
-        Dim dbCommand As SqlCommand
-        Dim dbReader As SqlDataReader
+        Dim dbCommand As SqlCommand = Nothing
+        Dim dbReader As SqlDataReader = Nothing
         Dim myGardetro_Wed As New Gardetro_Wed
+        Try
         ' SelectStatement sits between "SELECT " and " WHERE", so it must hold the column list and
         ' the FROM clause but no WHERE of its own. Every column name read below must appear in it,
         ' or the reader's indexer throws IndexOutOfRangeException.
@@ -214,12 +215,14 @@ Partial Public Class ObjectDbLoader
             If dbReader("F_Dim_OtaKALID") Is DBNull.Value Then myGardetro_Wed.F_Dim_OtaKALID = Nothing Else myGardetro_Wed.F_Dim_OtaKALID = Convert.ToInt32(dbReader("F_Dim_OtaKALID"))
             myGardetro_Wed.F_Dim_OtaKALID_Descr = "" & dbReader("F_Dim_OtaKALID_Descr")
         End If
+        Finally
         ' Closing the reader before the connection releases the result set first. The command and
         ' connection are then disposed in that order.
-        dbReader.Close()
-        dbCommand.Dispose()
+        If dbReader IsNot Nothing Then dbReader.Close()
+        If dbCommand IsNot Nothing Then dbCommand.Dispose()
         dbConnection.Close()
         dbConnection.Dispose()
+        End Try
         ' The object is returned whether or not a row was found. Only a populated WedID
         ' distinguishes a loaded record from an empty one.
         Return myGardetro_Wed
