@@ -13,7 +13,7 @@ Partial Public Class ObjectDbLoader
         ' ExecuteReader needs an open connection, so GetNewConnection is relied on to hand one
         ' back already opened. Which rows TOP picks is fixed only if SelectStatement ends with an
         ' ORDER BY.
-        Dim cn As SqlConnection = Globals.GetNewConnection
+        Using cn As SqlConnection = Globals.GetNewConnection
         Dim strTop As String = ""
         ' Only -1 means all rows. For example, 10 gives "SELECT  TOP 10  ..." and 0 gives an empty
         ' collection. Any other negative reaches SQL Server as TOP -n, which it rejects. The value
@@ -22,8 +22,8 @@ Partial Public Class ObjectDbLoader
         ' SelectStatement must start with the column list so TOP lands straight after SELECT.
         ' Every column name read below must appear in it, or the reader's name lookup throws for
         ' that row.
-        Dim cmd As New SqlCommand("SELECT " & strTop & " " & Gardetro_Wed.SelectStatement, cn)
-        Dim dr As SqlDataReader = cmd.ExecuteReader
+        Using cmd As New SqlCommand("SELECT " & strTop & " " & Gardetro_Wed.SelectStatement, cn)
+        Using dr As SqlDataReader = cmd.ExecuteReader
         Dim col As New Gardetro_WedCollection
         While dr.Read
             Dim obj As New Gardetro_Wed
@@ -436,13 +436,16 @@ Partial Public Class ObjectDbLoader
             col.Add(obj)
         End While
         ' The reader is closed before the connection because an open reader keeps the connection
-        ' busy. Cleanup runs only when the loop finishes without an exception.
+        ' busy. The Using blocks also release them when a row throws.
         dr.Close()
         cmd.Dispose()
         cn.Close()
         cn.Dispose()
         ' An empty result gives an empty collection, never Nothing.
         Return col
+        End Using
+        End Using
+        End Using
     End Function
 
 End Class
