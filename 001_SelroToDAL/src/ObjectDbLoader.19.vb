@@ -135,7 +135,9 @@ Partial Public Class ObjectDbLoader
         End If
 
         ' Execute the command
-        Dim dr As SqlClient.SqlDataReader = cmdGet.ExecuteReader()
+        Dim dr As SqlClient.SqlDataReader = Nothing
+        Try
+            dr = cmdGet.ExecuteReader()
         LoadAllTorlafen_SignaturesFromDb = New Torlafen_SignaturesCollection()
 
         Dim tmp As Torlafen_Signatures
@@ -153,11 +155,13 @@ Partial Public Class ObjectDbLoader
             If dr("S_Allow_Delete") IsNot DBNull.Value Then tmp.S_Allow_Delete = Convert.ToBoolean(dr("S_Allow_Delete"))
             LoadAllTorlafen_SignaturesFromDb.Add(tmp)
         Loop
-        ' Clean up
-        dr.Close()
-        cmdGet.Dispose()
-        conn.Close()
-        conn.Dispose()
+        Finally
+            ' Clean up
+            If dr IsNot Nothing Then dr.Close()
+            cmdGet.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
     Public Shared Function LoadReportsFromDb(ByVal ReportID As Long) As Report
@@ -286,7 +290,9 @@ Partial Public Class ObjectDbLoader
         End If
 
         ' Execute the command
-        Dim dr As SqlClient.SqlDataReader = cmdGet.ExecuteReader()
+        Dim dr As SqlClient.SqlDataReader = Nothing
+        Try
+            dr = cmdGet.ExecuteReader()
         LoadAllReportsFromDb = New ReportCollection()
 
         Dim tmp As Report
@@ -307,11 +313,13 @@ Partial Public Class ObjectDbLoader
             LoadAllReportsFromDb.Add(tmp)
 
         Loop
-        ' Clean up
-        dr.Close()
-        cmdGet.Dispose()
-        conn.Close()
-        conn.Dispose()
+        Finally
+            ' Clean up
+            If dr IsNot Nothing Then dr.Close()
+            cmdGet.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
     Public Shared Function LoadReportParametersFromDb(ByVal ParameterID As Long) As ReportParameter
@@ -469,7 +477,9 @@ Partial Public Class ObjectDbLoader
         End If
 
         ' Execute the command
-        Dim dr As SqlClient.SqlDataReader = cmdGet.ExecuteReader()
+        Dim dr As SqlClient.SqlDataReader = Nothing
+        Try
+            dr = cmdGet.ExecuteReader()
         LoadAllReportParametersFromDb = New ReportParameterCollection()
 
         Dim tmp As ReportParameter
@@ -495,11 +505,13 @@ Partial Public Class ObjectDbLoader
             LoadAllReportParametersFromDb.Add(tmp)
 
         Loop
-        ' Clean up
-        dr.Close()
-        cmdGet.Dispose()
-        conn.Close()
-        conn.Dispose()
+        Finally
+            ' Clean up
+            If dr IsNot Nothing Then dr.Close()
+            cmdGet.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
 End Class
