@@ -14,6 +14,7 @@ Partial Public Class ObjectDbLoader
         As NomarxiaCollection
 
         Dim oConn As SqlConnection = Globals.GetNewConnection()
+        Try
 
         Dim sSql As String = ""
 
@@ -61,9 +62,11 @@ Partial Public Class ObjectDbLoader
         cmdSelect.Dispose()
 
         oConn.Close()
-        oConn.Dispose()
 
         Return oColl
+        Finally
+            oConn.Dispose()
+        End Try
     End Function
 
 
@@ -253,6 +256,7 @@ Partial Public Class ObjectDbLoader
 
         ' create the connection and the command
         Dim oConn As SqlConnection = Globals.GetNewConnection()
+        Try
         Dim cmdSelect As New SqlCommand( _
             "SELECT " & AppUser.SelectStatement & " WHERE  T1.UserID=@UserID", oConn)
 
@@ -278,9 +282,11 @@ Partial Public Class ObjectDbLoader
         cmdSelect.Dispose()
 
         oConn.Close()
-        oConn.Dispose()
 
         Return oAppUser
+        Finally
+            oConn.Dispose()
+        End Try
     End Function
 
 
@@ -430,6 +436,7 @@ Partial Public Class ObjectDbLoader
 
         ' create the connection and the command
         Dim oConn As SqlConnection = Globals.GetNewConnection()
+        Try
 
         Dim sSql As String = ""
 
@@ -476,6 +483,7 @@ Partial Public Class ObjectDbLoader
 
             sWhere += " AND T1.UserName = @UserName"
 
+            cmdSelect.Dispose()
             cmdSelect = New SqlCommand( _
                 "SELECT " & sSql & " " & AppUser.SelectStatement & " " & sWhere _
                 & " ORDER BY UserID", _
@@ -511,6 +519,7 @@ Partial Public Class ObjectDbLoader
 
                 sWhere += " AND T1.UserName = @UserName"
 
+                cmdSelect.Dispose()
                 cmdSelect = New SqlCommand( _
                     "SELECT " & sSql & " " & AppUser.SelectStatement & " " & sWhere _
                     & " ORDER BY UserID", _
@@ -546,9 +555,11 @@ Partial Public Class ObjectDbLoader
         cmdSelect.Dispose()
 
         oConn.Close()
-        oConn.Dispose()
 
         Return oAppUser
+        Finally
+            oConn.Dispose()
+        End Try
     End Function
 
 #End Region
