@@ -191,6 +191,10 @@ Partial Public Class ObjectDbLoader
         Catch exSQL As Exception
             ' A failure while reading discards any rows already collected and returns Nothing.
             Console.WriteLine(exSQL.Message)
+            If dr IsNot Nothing Then dr.Close()
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
 
             LoadAllDimMainFromDb = Nothing
         End Try
@@ -415,6 +419,10 @@ Partial Public Class ObjectDbLoader
         Catch exSQL As Exception
             ' A failure while reading discards any rows already collected and returns Nothing.
             Console.WriteLine(exSQL.Message)
+            If dr IsNot Nothing Then dr.Close()
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
 
             LoadAllDimMainFromDb = Nothing
         End Try
