@@ -219,6 +219,8 @@ Partial Public Class ObjectDbLoader
             ' The error is only written to the console. The caller gets Nothing, the same
             ' result as a failed Open.
             Console.WriteLine(ex.Message)
+            Cmd.Dispose()
+            Con.Dispose()
             Return Nothing
         End Try
 
@@ -242,6 +244,7 @@ Partial Public Class ObjectDbLoader
         IDParameter.Value = EkthCat_ID
         Cmd.Parameters.Add(IDParameter)
 
+        Try
         Dim Reader As SqlClient.SqlDataReader = Cmd.ExecuteReader()
         Dim Gardetro_EkthCat_ As New Gardetro_EkthCat
         If Reader.Read Then
@@ -257,6 +260,10 @@ Partial Public Class ObjectDbLoader
         Con.Dispose()
 
         Return Gardetro_EkthCat_
+        Finally
+            Cmd.Dispose()
+            Con.Dispose()
+        End Try
 
     End Function
 
@@ -277,6 +284,7 @@ Partial Public Class ObjectDbLoader
         ' clause.
         Dim Cmd As New SqlCommand("SELECT " & sTopRecs & " " & Gardetro_EkthCat.Select_Statement & " ORDER BY EkthCat_Descr", Con)
 
+        Try
         Dim Reader As SqlClient.SqlDataReader = Cmd.ExecuteReader()
 
         Dim ObjColl As New Gardetro_EkthCatCollection()
@@ -297,6 +305,10 @@ Partial Public Class ObjectDbLoader
         Con.Dispose()
 
         Return ObjColl
+        Finally
+            Cmd.Dispose()
+            Con.Dispose()
+        End Try
 
     End Function
 
@@ -332,6 +344,7 @@ Partial Public Class ObjectDbLoader
             Cmd.Parameters.AddWithValue("@EkthCat_Descr", pEkthCat_Descr.Replace("*", "%") & "%")
         End If
 
+        Try
         Dim Reader As SqlClient.SqlDataReader = Cmd.ExecuteReader()
 
         Dim ObjColl As New Gardetro_EkthCatCollection()
@@ -352,6 +365,10 @@ Partial Public Class ObjectDbLoader
         Con.Dispose()
 
         Return ObjColl
+        Finally
+            Cmd.Dispose()
+            Con.Dispose()
+        End Try
 
     End Function
 
@@ -369,6 +386,7 @@ Partial Public Class ObjectDbLoader
         IDParameter.Value = Gardetro_EkthID
         Cmd.Parameters.Add(IDParameter)
 
+        Try
         Dim Reader As SqlClient.SqlDataReader = Cmd.ExecuteReader()
         Dim _Gardetro_BookEkth As New Gardetro_BookEkth
         If Reader.Read Then
@@ -501,6 +519,10 @@ Partial Public Class ObjectDbLoader
         Con.Dispose()
 
         Return _Gardetro_BookEkth
+        Finally
+            Cmd.Dispose()
+            Con.Dispose()
+        End Try
 
     End Function
 
