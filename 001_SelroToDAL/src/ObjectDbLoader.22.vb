@@ -28,6 +28,7 @@ Partial Public Class ObjectDbLoader
         ' Select_Statement has to supply the column list and FROM clause with no trailing WHERE,
         ' because the filtered overload appends its own WHERE after it.
         mDbCommand = New SqlClient.SqlCommand("SELECT " & [sTop] & " " & Gardetro_BookEkth.Select_Statement, mDbConn)
+        Try
         mDbDataReader = mDbCommand.ExecuteReader()
 
 
@@ -152,11 +153,13 @@ Partial Public Class ObjectDbLoader
             col.Add(object_)
         End While
 
+        Finally
         ' The reader is closed before the connection that it uses.
-        mDbDataReader.Close()
+        If mDbDataReader IsNot Nothing Then mDbDataReader.Close()
         mDbCommand.Dispose()
         mDbConn.Close()
         mDbConn.Dispose()
+        End Try
 
         Return col
 
@@ -217,6 +220,7 @@ Partial Public Class ObjectDbLoader
         If pEkthEgegram_F <> "" Then mDbCommand.Parameters.AddWithValue("@EkthEgegram_F", pEkthEgegram_F)
         If pEkthEgegram_L <> "" Then mDbCommand.Parameters.AddWithValue("@EkthEgegram_L", pEkthEgegram_L)
         If pEkthCat_ID <> "" Then mDbCommand.Parameters.AddWithValue("@EkthCat_ID", pEkthCat_ID)
+        Try
         mDbDataReader = mDbCommand.ExecuteReader()
 
 
@@ -332,10 +336,12 @@ Partial Public Class ObjectDbLoader
             col.Add(object_)
         End While
 
-        mDbDataReader.Close()
+        Finally
+        If mDbDataReader IsNot Nothing Then mDbDataReader.Close()
         mDbCommand.Dispose()
         mDbConn.Close()
         mDbConn.Dispose()
+        End Try
 
         Return col
     End Function
@@ -357,6 +363,7 @@ Partial Public Class ObjectDbLoader
         Dim param_Doctor_ID As New SqlClient.SqlParameter("@Doctor_ID", SqlDbType.Int)
         param_Doctor_ID.Value = Doctor_ID
         mDbCommand.Parameters.Add(param_Doctor_ID)
+        Try
         mDbDataReader = mDbCommand.ExecuteReader()
         ' Only the first row is read. Any further rows with the same id are ignored.
         If mDbDataReader.Read() Then
@@ -365,10 +372,12 @@ Partial Public Class ObjectDbLoader
             object_.Doctor_Location = "" & mDbDataReader("Doctor_Location")
 
         End If
-        mDbDataReader.Close()
+        Finally
+        If mDbDataReader IsNot Nothing Then mDbDataReader.Close()
         mDbCommand.Dispose()
         mDbConn.Close()
         mDbConn.Dispose()
+        End Try
 
         Return object_
 
@@ -396,6 +405,7 @@ Partial Public Class ObjectDbLoader
         ' ORDER BY is applied before TOP takes effect, so a capped list always holds the
         ' alphabetically first doctors.
         mDbCommand = New SqlClient.SqlCommand("SELECT " & [sTop] & " " & Gardetro_Doctors.SelectStatement & " ORDER BY Doctor_Descr", mDbConn)
+        Try
         mDbDataReader = mDbCommand.ExecuteReader()
 
 
@@ -408,10 +418,12 @@ Partial Public Class ObjectDbLoader
             col.Add(object_)
         End While
 
-        mDbDataReader.Close()
+        Finally
+        If mDbDataReader IsNot Nothing Then mDbDataReader.Close()
         mDbCommand.Dispose()
         mDbConn.Close()
         mDbConn.Dispose()
+        End Try
 
         Return col
 
@@ -452,6 +464,7 @@ Partial Public Class ObjectDbLoader
         ' pattern "ab%c%" once the trailing '%' from the query is added.
         If pDoctor_Descr <> "" Then mDbCommand.Parameters.AddWithValue("@Doctor_Descr", pDoctor_Descr.Replace("*", "%"))
         If pDoctor_Location <> "" Then mDbCommand.Parameters.AddWithValue("@Doctor_Location", pDoctor_Location.Replace("*", "%"))
+        Try
         mDbDataReader = mDbCommand.ExecuteReader()
 
 
@@ -465,10 +478,12 @@ Partial Public Class ObjectDbLoader
             col.Add(object_)
         End While
 
-        mDbDataReader.Close()
+        Finally
+        If mDbDataReader IsNot Nothing Then mDbDataReader.Close()
         mDbCommand.Dispose()
         mDbConn.Close()
         mDbConn.Dispose()
+        End Try
 
         Return col
     End Function
