@@ -12,7 +12,7 @@ Partial Public Class ObjectDbLoader
     Public Shared Function LoadGardetro_SSFromDb(ByVal SSID As Long) As Gardetro_SS
         Dim Cmd As SqlClient.SqlCommand
         Dim Conn As SqlClient.SqlConnection = GetNewConnection()
-        Dim Rdr As SqlClient.SqlDataReader
+        Dim Rdr As SqlClient.SqlDataReader = Nothing
         Dim objGardetro_SS As New Gardetro_SS
 
         ' The text has " WHERE" appended directly after SelectStatement, so SelectStatement must
@@ -26,6 +26,7 @@ Partial Public Class ObjectDbLoader
         Cmd.Parameters.Add(PSSID)
 
         ' ExecuteReader needs Conn to be open at this point.
+        Try
         Rdr = Cmd.ExecuteReader()
         ' Only the first row is read. If several rows share the SSID, the others are ignored.
         If Rdr.Read() Then
@@ -282,13 +283,15 @@ Partial Public Class ObjectDbLoader
             End If
             objGardetro_SS.F_Dim_OtaKALID_Descr = "" & Rdr("F_Dim_OtaKALID_Descr")
         End If
+        Finally
         ' The reader is closed before the connection because an open reader keeps the connection
-        ' busy. These cleanup calls are skipped if an exception is thrown above.
-        Rdr.Close()
+        ' busy. These cleanup calls also run if an exception is thrown above.
+        If Rdr IsNot Nothing Then Rdr.Close()
         Cmd.Dispose()
 
         Conn.Close()
         Conn.Dispose()
+        End Try
 
         ' When no row matched, this is the same object created at the start, with none of its
         ' properties set by this method.
