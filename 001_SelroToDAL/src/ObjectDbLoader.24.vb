@@ -30,6 +30,7 @@ Partial Public Class ObjectDbLoader
         ' "SELECT  TOP 50   " followed by SelectStatement.
         cmd = New SqlCommand("SELECT " & strSelectTop & " " & Gardetro_SS.SelectStatement, conn)
 
+        Try
         oReader = cmd.ExecuteReader()
 
         oGardetro_SSCol = New Gardetro_SSCollection()
@@ -299,12 +300,14 @@ Partial Public Class ObjectDbLoader
             oGardetro_SSCol.Add(oGardetro_SS)
         End While
 
+        Finally
         ' The reader is closed before the connection. All rows are already copied into objects
         ' by then, so the returned collection holds no link to the reader or the connection.
-        oReader.Close()
+        If oReader IsNot Nothing Then oReader.Close()
         cmd.Dispose()
         conn.Close()
         conn.Dispose()
+        End Try
 
         Return oGardetro_SSCol
     End Function
