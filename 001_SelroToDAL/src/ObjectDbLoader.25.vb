@@ -279,9 +279,11 @@ Partial Public Class ObjectDbLoader
 
     Dim l_sqlCommand As New SqlCommand("SELECT " & l_strTOP & " " & Gardetro_SS.SelectStatement & " " & _
                                        where_clause, l_oSqlConnection)
-    l_sqlCommand.Parameters.AddRange(l_Params.ToArray())
-    Dim dr As SqlDataReader = l_sqlCommand.ExecuteReader
+    Dim dr As SqlDataReader = Nothing
     Dim l_Col As New Gardetro_SSCollection
+    Try
+    l_sqlCommand.Parameters.AddRange(l_Params.ToArray())
+    dr = l_sqlCommand.ExecuteReader
     Do While dr.Read
       Dim l_Record As New Gardetro_SS
       l_Record.SSID = Convert.ToInt32(dr("SSID"))
@@ -403,11 +405,13 @@ Partial Public Class ObjectDbLoader
 
       l_Col.Add(l_Record)
     Loop
-    dr.Close()
+    Finally
+    If dr IsNot Nothing Then dr.Close()
     l_sqlCommand.Dispose()
 
     l_oSqlConnection.Close()
     l_oSqlConnection.Dispose()
+    End Try
 
     Return l_Col
   End Function
