@@ -88,6 +88,7 @@ Partial Public Class ObjectDbLoader
         ' filters actually used are in the list.
         cmd.Parameters.AddRange(params.ToArray())
 
+        Try
         dr = cmd.ExecuteReader()
 
         returnColl = New Objects.ApplicationCollection()
@@ -129,12 +130,14 @@ Partial Public Class ObjectDbLoader
 
         Loop
 
-        ' The reader is closed first because it keeps the connection busy until then.
-        dr.Close()
-        cmd.Dispose()
+        Finally
+            ' The reader is closed first because it keeps the connection busy until then.
+            If dr IsNot Nothing Then dr.Close()
+            cmd.Dispose()
 
-        cn.Close()
-        cn.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return returnColl
 
@@ -168,6 +171,7 @@ Partial Public Class ObjectDbLoader
         param.Value = RoleID
         cmd.Parameters.Add(param)
 
+        Try
         dr = cmd.ExecuteReader()
 
         If (dr.Read()) Then
@@ -185,11 +189,13 @@ Partial Public Class ObjectDbLoader
 
         End If
 
-        dr.Close()
-        cmd.Dispose()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cmd.Dispose()
 
-        cn.Close()
-        cn.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return returnObj
 
@@ -824,6 +830,7 @@ Partial Public Class ObjectDbLoader
         param.Value = RoleID
         cmd.Parameters.Add(param)
 
+        Try
         dr = cmd.ExecuteReader()
 
         If (dr.Read()) Then
@@ -847,11 +854,13 @@ Partial Public Class ObjectDbLoader
 
         End If
 
-        dr.Close()
-        cmd.Dispose()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cmd.Dispose()
 
-        cn.Close()
-        cn.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return returnObj
 
