@@ -24,33 +24,37 @@ Partial Public Class ObjectDbLoader
 
         Dim cmd As New SqlCommand("SELECT " & strTop & " " & UserRole.SelectStatement & " ORDER BY AppName, RoleDescr", cn)
 
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
 
         Dim Res As New UserRoleCollection
         Dim obj As UserRole
 
-        Do While dr.Read()
+        Try
+            dr = cmd.ExecuteReader()
 
-            obj = New UserRole()
+            Do While dr.Read()
 
-            ' Convert.ToInt32 throws on DBNull, so these columns must hold a value in every
-            ' returned row.
-            obj.UserID = Convert.ToInt32(dr("UserID"))
-            obj.RoleID = Convert.ToInt32(dr("RoleID"))
-            ' Concatenating with "" turns a DBNull column into an empty string instead of
-            ' throwing.
-            obj.RoleDescr = "" & dr("RoleDescr")
-            obj.AppName = "" & dr("AppName")
-            obj.UserFullName = "" & dr("UserFullName")
-            obj.AppID = Convert.ToInt32(dr("AppID"))
+                obj = New UserRole()
 
-            Res.Add(obj)
-        Loop
+                ' Convert.ToInt32 throws on DBNull, so these columns must hold a value in every
+                ' returned row.
+                obj.UserID = Convert.ToInt32(dr("UserID"))
+                obj.RoleID = Convert.ToInt32(dr("RoleID"))
+                ' Concatenating with "" turns a DBNull column into an empty string instead of
+                ' throwing.
+                obj.RoleDescr = "" & dr("RoleDescr")
+                obj.AppName = "" & dr("AppName")
+                obj.UserFullName = "" & dr("UserFullName")
+                obj.AppID = Convert.ToInt32(dr("AppID"))
 
-        dr.Close()
-        cmd.Dispose()
-        cn.Close()
-        cn.Dispose()
+                Res.Add(obj)
+            Loop
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return Res
 
@@ -320,6 +324,9 @@ Partial Public Class ObjectDbLoader
         Try
             dr = cmd.ExecuteReader()
         Catch ex As Exception
+            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
             Throw ex
         End Try
 
