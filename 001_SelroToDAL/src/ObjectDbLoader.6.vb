@@ -13,19 +13,22 @@ Partial Public Class ObjectDbLoader
 		If iCount <> -1 Then sCount = " TOP " & iCount & " "
 		oCmd = New SqlClient.SqlCommand("SELECT " & sCount & " C_ID as T_ID, C_Descr as T_Descr FROM Gardetro_Cemeteries ORDER BY C_Descr", oConn)
 
-		oReader = oCmd.ExecuteReader()
 		Dim oList As New Table_TwoFieldsCollection
-		Do While oReader.Read()
-			oTable = New Table_TwoFields
-			oTable.T_ID = Convert.ToInt32(oReader("T_ID"))
-			' Concatenating with "" turns a DBNull description into an empty string.
-			oTable.T_Descr = "" & oReader("T_Descr")
-			oList.Add(oTable)
-		Loop
-		oReader.Close()
-		oCmd.Dispose()
-		oConn.Close()
-		oConn.Dispose()
+		Try
+			oReader = oCmd.ExecuteReader()
+			Do While oReader.Read()
+				oTable = New Table_TwoFields
+				oTable.T_ID = Convert.ToInt32(oReader("T_ID"))
+				' Concatenating with "" turns a DBNull description into an empty string.
+				oTable.T_Descr = "" & oReader("T_Descr")
+				oList.Add(oTable)
+			Loop
+		Finally
+			If oReader IsNot Nothing Then oReader.Close()
+			oCmd.Dispose()
+			oConn.Close()
+			oConn.Dispose()
+		End Try
 		Return oList
 	End Function
 
@@ -58,18 +61,21 @@ Partial Public Class ObjectDbLoader
 			oCmd.Parameters.AddWithValue("@Descr", pDescr.Replace("*", "%") & "%")
 		End If
 
-		oReader = oCmd.ExecuteReader()
 		Dim oList As New Table_TwoFieldsCollection
-		Do While oReader.Read()
-			oTable = New Table_TwoFields
-			oTable.T_ID = Convert.ToInt32(oReader("T_ID"))
-			oTable.T_Descr = "" & oReader("T_Descr")
-			oList.Add(oTable)
-		Loop
-		oReader.Close()
-		oCmd.Dispose()
-		oConn.Close()
-		oConn.Dispose()
+		Try
+			oReader = oCmd.ExecuteReader()
+			Do While oReader.Read()
+				oTable = New Table_TwoFields
+				oTable.T_ID = Convert.ToInt32(oReader("T_ID"))
+				oTable.T_Descr = "" & oReader("T_Descr")
+				oList.Add(oTable)
+			Loop
+		Finally
+			If oReader IsNot Nothing Then oReader.Close()
+			oCmd.Dispose()
+			oConn.Close()
+			oConn.Dispose()
+		End Try
 		Return oList
 	End Function
 
