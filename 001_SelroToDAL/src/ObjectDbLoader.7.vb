@@ -19,7 +19,7 @@ Partial Public Class ObjectDbLoader
         Dim conn As SqlConnection = Globals.GetNewConnection()
 
         Dim cmd As SqlCommand
-        Dim dr As SqlDataReader
+        Dim dr As SqlDataReader = Nothing
 
         'Create and initialize the return object
         Dim ret_value As New Gardetro_Gen()
@@ -41,6 +41,7 @@ Partial Public Class ObjectDbLoader
 
         ' The open reader keeps the connection busy until dr.Close below. No other command can run
         ' on this connection before then.
+        Try
         dr = cmd.ExecuteReader()
 
         ' Only the first row is read. If several rows share the GenID, the rest are ignored. If
@@ -676,8 +677,9 @@ Partial Public Class ObjectDbLoader
 
         End If 'loaded
 
+        Finally
         'Clean up command and connection
-        dr.Close()
+        If dr IsNot Nothing Then dr.Close()
         ' This cleanup runs whether or not a row was found, so a not-found lookup also closes the
         ' reader and the connection.
         cmd.Dispose()
@@ -686,6 +688,7 @@ Partial Public Class ObjectDbLoader
         ' Dispose after Close is allowed on SqlConnection. Both leave the connection unusable for
         ' this method afterwards.
         conn.Dispose()
+        End Try
 
         ' Only fields whose columns were copied above carry stored values. Every other property
         ' keeps what the Gardetro_Gen constructor set.
