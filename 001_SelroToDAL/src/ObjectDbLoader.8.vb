@@ -30,6 +30,7 @@ Partial Public Class ObjectDbLoader
 		cmd = New SqlCommand("SELECT " & top & " " & Gardetro_Gen.SelectStatement, conn)
 		' The reader holds the connection until dr.Close below, so this connection cannot run
 		' another command while the loop is going.
+		Try
 		dr = cmd.ExecuteReader()
 		items = New Gardetro_GenCollection()
 		Do While dr.Read()
@@ -217,11 +218,13 @@ Partial Public Class ObjectDbLoader
             ' Rows are added in the order the reader returns them.
             items.Add(item)
 		Loop
+		Finally
 		' The reader is closed before the connection it was reading from is closed.
-		dr.Close()
+		If dr IsNot Nothing Then dr.Close()
 		cmd.Dispose()
 		conn.Close()
 		conn.Dispose()
+		End Try
 
 		Return items
 	End Function
