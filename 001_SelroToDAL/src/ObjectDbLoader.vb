@@ -7,7 +7,7 @@ Partial Public Class ObjectDbLoader
     Public Shared Function LoadOtaFromDb(ByVal OtaID As Long) As Ota
         ' ExecuteReader is called without Open, so GetNewConnection must return a connection that
         ' is already open.
-        Dim dbConn As SqlConnection = Globals.GetNewConnection
+        Using dbConn As SqlConnection = Globals.GetNewConnection
         ' SelectStatement must end with its FROM or JOIN part and contain no WHERE, because a
         ' WHERE clause is appended directly after it.
         Dim cmdSelect As SqlCommand = New SqlCommand("SELECT " & Ota.SelectStatement & " WHERE OtaID=@OtaID", dbConn)
@@ -72,6 +72,7 @@ Partial Public Class ObjectDbLoader
         dbConn.Dispose()
 
         Return col
+        End Using
     End Function
 
     Public Shared Function LoadAllOtaFromDb(ByVal iCount As Integer) As OtaCollection
@@ -145,7 +146,7 @@ Partial Public Class ObjectDbLoader
                                             ByVal pOnly_Kal As String, _
                                             ByVal pKal_ID As String, _
                                             ByVal iCount As Integer) As OtaCollection
-        Dim dbConn As SqlConnection = Globals.GetNewConnection
+        Using dbConn As SqlConnection = Globals.GetNewConnection
         Dim topPart As String = ""
         ' Starting with 1=1 lets every filter add " AND ..." without checking whether it is the
         ' first condition.
@@ -262,6 +263,7 @@ Partial Public Class ObjectDbLoader
         dbConn.Dispose()
 
         Return col
+        End Using
     End Function
 #End Region '"OTA"
 #Region "OTA_PARAMS"
@@ -437,7 +439,7 @@ Partial Public Class ObjectDbLoader
                                         ByVal pDDIsEdra As String, _
                                         ByVal pDDIsDimos As String, _
                                         ByVal iCount As Integer) As DDCollection
-        Dim dbConn As SqlConnection = Globals.GetNewConnection
+        Using dbConn As SqlConnection = Globals.GetNewConnection
         Dim topPart As String = ""
         Dim params As New List(Of SqlParameter)
         If Not iCount = -1 Then
@@ -517,6 +519,7 @@ Partial Public Class ObjectDbLoader
         dbConn.Dispose()
 
         Return col
+        End Using
     End Function
 #End Region '"DD"
 
