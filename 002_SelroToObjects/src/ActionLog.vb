@@ -115,7 +115,7 @@ Public Class ActionLog
     ''' Column list and FROM clause without the SELECT keyword; columns come back in this order.
     ''' </summary>
     Public Shared SelectStatement As String = _
-          " LogID, UserID, ActionID, ActionDate, RecordID, Values from Torlafen_ActionLog"
+          " LogID, UserID, ActionID, ActionDate, RecordID, [Values] from Torlafen_ActionLog"
 
 #End Region
 End Class
