@@ -383,6 +383,7 @@ Partial Public Class ObjectDbLoader
 
         oMyCommand = New SqlCommand("SELECT " & lTopCount & " " & Gardetro_Death.SelectStatement & " " & sqlWhereClause, oMyConnection)
         oMyCommand.Parameters.AddRange(oParams.ToArray())
+        Try
         oMyDatareader = oMyCommand.ExecuteReader()
         oGardetro_DeathCol = New Gardetro_DeathCollection
 
@@ -640,11 +641,13 @@ Partial Public Class ObjectDbLoader
 
         End While
 
-        oMyDatareader.Close()
+        Finally
+        If oMyDatareader IsNot Nothing Then oMyDatareader.Close()
         oMyCommand.Dispose()
 
         oMyConnection.Close()
         oMyConnection.Dispose()
+        End Try
 
         Return oGardetro_DeathCol
     End Function

@@ -343,6 +343,7 @@ Partial Public Class ObjectDbLoader
         oSqlCommand.Parameters.AddRange(oParams.ToArray())
 
         'get records 
+        Try
         oSqlDataReader = oSqlCommand.ExecuteReader()
         While oSqlDataReader.Read()
             oObject = New Gardetro_Wed
@@ -506,10 +507,12 @@ Partial Public Class ObjectDbLoader
             oObjectCollection.Add(oObject)
         End While
         ' Close all the opened objects
-        oSqlDataReader.Close()
+        Finally
+        If oSqlDataReader IsNot Nothing Then oSqlDataReader.Close()
         oSqlCommand.Dispose()
         oSqlConnection.Close()
         oSqlConnection.Dispose()
+        End Try
         Return oObjectCollection
     End Function
 
