@@ -37,7 +37,6 @@ Public Class BookTests
         Return ObjectDbLoader.LoadAllGardetroMetFromDb("", "", deathID, "", "", metID, text, "", "", "", -1)
     End Function
 
-    ' Issue 9, job 1
     <Fact>
     Public Sub BookEntry_RecordOpenEditDeleteWithTheChecks()
         Dim job As New Epaggelma : job.EpagDescr = "Γεωργός"
@@ -68,7 +67,6 @@ Public Class BookTests
         Assert.Null(ObjectDbLoader.LoadGardetro_BookEkthFromDb(id).Gardetro_EkthID)
     End Sub
 
-    ' Issue 9, job 2
     <Fact>
     Public Sub BookEntries_ListAndSearch()
         Dim cat As Long = AddCat("Δήλωση", "")
@@ -85,7 +83,6 @@ Public Class BookTests
         Assert.Equal("Κέντρο", CStr(found(0).OTA_DDDescr))
     End Sub
 
-    ' Issue 9, job 3
     <Fact>
     Public Sub BookNumbering_ProposesTheNextNumberUntilTheVolumeIsFull()
         Globals.SetDefaultValue(3, "BookEkth_etos", "2024")
@@ -102,7 +99,6 @@ Public Class BookTests
         Assert.Equal(0, Globals.GetArTomosForYearAndTomos_BookEkth(2024, "2"))
     End Sub
 
-    ' Issue 9, job 4
     <Fact>
     Public Sub Categories_KeepAndFetchTheTemplate()
         Dim id As Long = AddCat("Δήλωση γέννησης", "Ο/Η {0}")
@@ -119,7 +115,6 @@ Public Class BookTests
         Assert.Equal(1, ObjectDbLoader.LoadAllGardetro_EkthCatFromDb(-1).Count)
     End Sub
 
-    ' Issue 9, job 5
     <Fact>
     Public Sub Notes_AddEditListSearchRemove()
         Dim fix As Long = AddType("Διόρθωση", 1)
@@ -155,7 +150,6 @@ Public Class BookTests
         Assert.Null(ObjectDbLoader.LoadGardetroMetFromDb(CStr(aa)).MetOrder)
     End Sub
 
-    ' Issue 9, job 6
     <Fact>
     Public Sub NoteTypes_KeepTheCatalogue()
         Dim id As Long = AddType("Διόρθωση", 1)
@@ -173,7 +167,6 @@ Public Class BookTests
         Assert.Equal(1, ObjectDbLoader.LoadAllGardetroMetavolesFromDb(-1).Count)
     End Sub
 
-    ' Issue 9, job 7
     <Fact>
     Public Sub VolumeStyle_ChooseGreekAndConvert()
         DataProviderSql.Update_Gardetro_Id_Tomos(2)

@@ -37,7 +37,6 @@ Public Class DeathTests
         Globals.SetDefaultValue(3, "gardetro_death_max_ar_tomos", max)
     End Sub
 
-    ' Job 1
     <Fact>
     Public Sub RegisterDeath_AfterTheChecksGivesTheNewId()
         Assert.False(Globals.CheckExistance_Death(2024, "1", 1, ""))
@@ -62,7 +61,6 @@ Public Class DeathTests
         Assert.False(Globals.Check_Duplicates_Death("Γιώργος", "Παπαδόπουλος", "2024-03-05", "Αθήνα"))
     End Sub
 
-    ' Job 2
     <Fact>
     Public Sub ProposeVolumeAndNumber_FromTheDefaultsAndTheRecordedDeaths()
         SetNumbering("2024", "2", "3")
@@ -86,7 +84,6 @@ Public Class DeathTests
         Assert.Equal("1", Globals.GetTomosForYear_Death(2025))
     End Sub
 
-    ' Job 3
     <Fact>
     Public Sub OpenDeath_ReadsTheRecordAndItsLookups()
         Dim dd As New DD : dd.DDDescr = "Κέντρο"
@@ -107,7 +104,6 @@ Public Class DeathTests
         Assert.Null(ObjectDbLoader.LoadGardetro_DeathFromDb(999).DeathID)
     End Sub
 
-    ' Job 4
     <Fact>
     Public Sub EditDeath_ChecksTheNumberThenUpdates()
         Dim id As Long = Add(NewDeath(2024, "1", 1, "Α"))
@@ -124,7 +120,6 @@ Public Class DeathTests
         Assert.Equal("Α", CStr(got.Dead_Lname))
     End Sub
 
-    ' Job 5
     <Fact>
     Public Sub DeleteDeath_WithItsChildrenOnly()
         Dim id As Long = Add(NewDeath(2024, "1", 1, "Α"))
@@ -139,7 +134,6 @@ Public Class DeathTests
         Assert.Equal(1, ObjectDbLoader.LoadAllGardetro_DeathFromDb(-1).Count)
     End Sub
 
-    ' Job 6
     <Fact>
     Public Sub ListDeaths_AllOrTheFirstN()
         Add(NewDeath(2024, "1", 1, "Α")) : Add(NewDeath(2024, "1", 2, "Β")) : Add(NewDeath(2024, "1", 3, "Γ"))
@@ -170,7 +164,6 @@ Public Class DeathTests
         Assert.Equal(idb, CLng(Assert.Single(byDeclaration).DeathID))
     End Sub
 
-    ' Job 7
     <Fact>
     Public Sub KeepChildren_AddEditLoadListSearchRemove()
         Dim death As Long = Add(NewDeath(2024, "1", 1, "Α"))
@@ -190,7 +183,6 @@ Public Class DeathTests
         Assert.Equal(1, ObjectDbLoader.LoadAllGardetro_Death_ChildFromDb("", CStr(death), "", "", "", -1).Count)
     End Sub
 
-    ' Job 8
     <Fact>
     Public Sub KeepDeclarants_AddEditLoadListSearchRemove()
         Dim job As New Epaggelma : job.EpagDescr = "Γιατρός"
