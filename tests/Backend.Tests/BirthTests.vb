@@ -45,9 +45,9 @@ Public Class BirthTests
 
     <Fact>
     Public Sub ProposeTheVolumeAndTheNextNumber()
-        Globals.SetDefaultValue(3, "gardetro_tomos", "2")
-        Globals.SetDefaultValue(3, "gardetro_etos", "2024")
-        Globals.SetDefaultValue(3, "GARDETRO_MAX_AR_TOMOS", "5")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_etos", "2024")
+        Globals.SetDefaultValue(Globals.App_ID, "GARDETRO_MAX_AR_TOMOS", "5")
         Birth(1, "2")
         Birth(2, "2")
         Assert.Equal("2", Globals.GetMaxTomos_Gen(2024))
@@ -171,9 +171,9 @@ Public Class BirthTests
 
     <Fact>
     Public Sub AFullVolumeIsReportedAndANewYearStartsAtVolumeOne()
-        Globals.SetDefaultValue(3, "gardetro_tomos", "2")
-        Globals.SetDefaultValue(3, "gardetro_etos", "2023")
-        Globals.SetDefaultValue(3, "GARDETRO_MAX_AR_TOMOS", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_etos", "2023")
+        Globals.SetDefaultValue(Globals.App_ID, "GARDETRO_MAX_AR_TOMOS", "2")
         Assert.Equal("", Globals.GetMaxTomos_Gen(2024))
         Assert.Equal("1", Globals.GetTomosForYear_Gen(2024))
         Birth(1, "2", etos:=2023)

@@ -85,9 +85,9 @@ Public Class BookTests
 
     <Fact>
     Public Sub BookNumbering_ProposesTheNextNumberUntilTheVolumeIsFull()
-        Globals.SetDefaultValue(3, "BookEkth_etos", "2024")
-        Globals.SetDefaultValue(3, "BookEkth_tomos", "2")
-        Globals.SetDefaultValue(3, "BookEkth_MAX_AR_TOMOS", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "BookEkth_etos", "2024")
+        Globals.SetDefaultValue(Globals.App_ID, "BookEkth_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "BookEkth_MAX_AR_TOMOS", "2")
         AddEntry(2024, "2", 1)
         Assert.Equal("2", Globals.GetMaxTomos_BookEkth(2024))
         Assert.Equal("", Globals.GetMaxTomos_BookEkth(2025))

@@ -32,9 +32,9 @@ Public Class DeathTests
     End Function
 
     Private Shared Sub SetNumbering(etos As String, tomos As String, max As String)
-        Globals.SetDefaultValue(3, "gardetro_death_etos", etos)
-        Globals.SetDefaultValue(3, "gardetro_death_tomos", tomos)
-        Globals.SetDefaultValue(3, "gardetro_death_max_ar_tomos", max)
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_death_etos", etos)
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_death_tomos", tomos)
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_death_max_ar_tomos", max)
     End Sub
 
     <Fact>

@@ -12,8 +12,8 @@ Public Class ExportTests
             cn.Open()
             Call New SqlCommand("CREATE TABLE prefecture_batch (prefecture_code_tx text, batch_no_nr int); INSERT INTO prefecture_batch VALUES ('18', 7), ('19', 42)", cn).ExecuteNonQuery()
         End Using
-        Globals.SetDefaultValue(3, "Statistics_DB_Path", jet)
-        Globals.SetDefaultValue(3, "Statistics_OTA_ID", "1905")
+        Globals.SetDefaultValue(Globals.App_ID, "Statistics_DB_Path", jet)
+        Globals.SetDefaultValue(Globals.App_ID, "Statistics_OTA_ID", "1905")
         DataProviderSql.UpdateSqlOta_Params(New Ota_Params With {.Ota_Name_Gen = "Αθηναίων", .Ota_Nomarxia = "Αττικής"})
         Globals.SetDataSet("INSERT INTO Statistics_Yphkoothta VALUES (5, '049'); INSERT INTO Statistics_Thriskeyma VALUES (7, '11')")
     End Sub
@@ -145,7 +145,7 @@ Public Class ExportTests
     Public Sub AnExportWithoutTheJetFileAsksToCheckTheSettingsOrThePath()
         IO.File.Delete(jet)
         Assert.Contains("ελέγξτε τις ρυθμίσεις", Assert.Throws(Of ApplicationException)(Function() Globals.Export_Gen_Stats("", "")).Message)
-        Globals.SetDefaultValue(3, "Statistics_DB_Path", IO.Path.Combine(jet, "none.mdb"))
+        Globals.SetDefaultValue(Globals.App_ID, "Statistics_DB_Path", IO.Path.Combine(jet, "none.mdb"))
         Assert.Contains("Αδύνατη εύρεση αρχείου", Assert.Throws(Of ApplicationException)(Function() Globals.Export_Death_Stats("", "")).Message)
     End Sub
 

@@ -63,9 +63,9 @@ Public Class MarriageTests
 
     <Fact>
     Public Sub ProposeVolumeAndNumber()
-        Globals.SetDefaultValue(3, "gardetro_wed_etos", "2024")
-        Globals.SetDefaultValue(3, "gardetro_wed_tomos", "2")
-        Globals.SetDefaultValue(3, "gardetro_wed_max_ar_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_etos", "2024")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_max_ar_tomos", "2")
         DataProviderSql.AddSqlGardetro_Wed(Wed(1, "Παππάς", Nothing))
         Assert.Equal("2", Globals.GetMaxTomos_Wed(2024))
         Assert.Equal(1, Globals.GetMaxArTomos_Wed(2024, "2"))
@@ -76,9 +76,9 @@ Public Class MarriageTests
 
     <Fact>
     Public Sub AFullVolumeProposesNoNumber()
-        Globals.SetDefaultValue(3, "gardetro_wed_etos", "2024")
-        Globals.SetDefaultValue(3, "gardetro_wed_tomos", "2")
-        Globals.SetDefaultValue(3, "gardetro_wed_max_ar_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_etos", "2024")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_max_ar_tomos", "2")
         DataProviderSql.AddSqlGardetro_Wed(Wed(1, "Παππάς", Nothing))
         DataProviderSql.AddSqlGardetro_Wed(Wed(2, "Νικολάου", Nothing))
         Assert.Equal("Full", Globals.GetTomosForYear_Wed(2024))
@@ -87,9 +87,9 @@ Public Class MarriageTests
 
     <Fact>
     Public Sub AnotherYearStartsAtVolumeOneNumberOne()
-        Globals.SetDefaultValue(3, "gardetro_wed_etos", "2023")
-        Globals.SetDefaultValue(3, "gardetro_wed_tomos", "4")
-        Globals.SetDefaultValue(3, "gardetro_wed_max_ar_tomos", "100")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_etos", "2023")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_tomos", "4")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_wed_max_ar_tomos", "100")
         Assert.Equal("", Globals.GetMaxTomos_Wed(2024))
         Assert.Equal("1", Globals.GetTomosForYear_Wed(2024))
         Assert.Equal(1, Globals.GetNextGardetroWedArTomos(2024, "1"))

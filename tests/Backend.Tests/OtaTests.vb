@@ -150,9 +150,9 @@ Public Class OtaTests
     Public Sub TheRegistrysMunicipalityIsStoredAsDefaultValues()
         Globals.Dim_ConString = Registry(True)
         Assert.True(Globals.Get_Dimotologio_OTA_info())
-        Assert.Equal("7", Globals.GetDefaultValue(3, "Dim_OTAID"))
-        Assert.Equal("Δήμος Χ", Globals.GetDefaultValue(3, "Dim_OTADescr"))
-        Assert.Equal("Νομός Υ", Globals.GetDefaultValue(3, "Dim_OTA_NomosDescr"))
+        Assert.Equal("7", Globals.GetDefaultValue(Globals.App_ID, "Dim_OTAID"))
+        Assert.Equal("Δήμος Χ", Globals.GetDefaultValue(Globals.App_ID, "Dim_OTADescr"))
+        Assert.Equal("Νομός Υ", Globals.GetDefaultValue(Globals.App_ID, "Dim_OTA_NomosDescr"))
     End Sub
 
     <Fact>
@@ -179,7 +179,7 @@ Public Class OtaTests
     Public Sub WhenTheRegistryCannotBeReadTheLinkReportsFailure()
         Globals.Dim_ConString = Registry(False)
         Assert.False(Globals.Get_Dimotologio_OTA_info())
-        Assert.Equal("", Globals.GetDefaultValue(3, "Dim_OTAID"))
+        Assert.Equal("", Globals.GetDefaultValue(Globals.App_ID, "Dim_OTAID"))
         Assert.Null(ObjectDbLoader.LoadAllDimMainFromDb(-1))
         Assert.Null(ObjectDbLoader.LoadDimMain_Syzygos_FromDb("", True))
     End Sub

@@ -31,9 +31,9 @@ Public Class PartnershipTests
 
     <Fact>
     Public Sub ProposeVolumeAndNumber()
-        Globals.SetDefaultValue(3, "gardetro_ss_etos", "2024")
-        Globals.SetDefaultValue(3, "gardetro_ss_tomos", "1")
-        Globals.SetDefaultValue(3, "gardetro_ss_max_ar_tomos", "2")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_ss_etos", "2024")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_ss_tomos", "1")
+        Globals.SetDefaultValue(Globals.App_ID, "gardetro_ss_max_ar_tomos", "2")
         DataProviderSql.AddSqlGardetro_SS(SS(1, "Αλεξίου", Nothing))
         Assert.Equal("1", Globals.GetMaxTomos_SS(2024))
         Assert.Equal(1, Globals.GetMaxArTomos_SS(2024, "1"))

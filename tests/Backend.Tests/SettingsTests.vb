@@ -20,31 +20,31 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub DefaultValuesAreAddedLoadedUpdatedAndDeleted()
-        Dim id As Integer = CInt(DataProviderSql.AddSqlDefaultValue(New DefaultValue With {.AppID = 3, .DefValueName = "gardetro_etos", .DefValue = "2020"}))
+        Dim id As Integer = CInt(DataProviderSql.AddSqlDefaultValue(New DefaultValue With {.AppID = Globals.App_ID, .DefValueName = "gardetro_etos", .DefValue = "2020"}))
         Dim dv As DefaultValue = ObjectDbLoader.LoadDefaultValueFromDb(id)
         Assert.Equal("Ληξιαρχείο", CStr(dv.AppName))
         dv.DefValue = "2021"
         DataProviderSql.UpdateSqlDefaultValue(dv)
-        Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb("", "3", "", "202*1", -1).Count)
+        Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb("", Globals.App_ID, "", "202*1", -1).Count)
         DataProviderSql.UpdateSqlDefaultValue_ByValName(New DefaultValue With {.DefValueName = "gardetro_etos", .DefValue = "2022"})
         Assert.Equal("2022", CStr(ObjectDbLoader.LoadDefaultValueFromDb(id).DefValue))
         DataProviderSql.DeleteSqlDefaultValue(id)
-        Assert.Equal(0, ObjectDbLoader.LoadAllDefaultValueFromDb("", "3", "gardetro_etos", "", -1).Count)
+        Assert.Equal(0, ObjectDbLoader.LoadAllDefaultValueFromDb("", Globals.App_ID, "gardetro_etos", "", -1).Count)
     End Sub
 
     <Fact>
     Public Sub SetDefaultValueAddsThenChangesAndGetDefaultValueReadsIt()
-        Assert.True(Globals.SetDefaultValue(3, "gardetro_tomos", "A") > 0)
-        Assert.Equal(-1, Globals.SetDefaultValue(3, "gardetro_tomos", "B"))
-        Assert.Equal("B", Globals.GetDefaultValue(3, "gardetro_tomos"))
-        Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb("", "3", "gardetro_tomos", "", -1).Count)
+        Assert.True(Globals.SetDefaultValue(Globals.App_ID, "gardetro_tomos", "A") > 0)
+        Assert.Equal(-1, Globals.SetDefaultValue(Globals.App_ID, "gardetro_tomos", "B"))
+        Assert.Equal("B", Globals.GetDefaultValue(Globals.App_ID, "gardetro_tomos"))
+        Assert.Equal(1, ObjectDbLoader.LoadAllDefaultValueFromDb("", Globals.App_ID, "gardetro_tomos", "", -1).Count)
     End Sub
 
     <Fact>
     Public Sub GetDefaultValueGivesEmptyTextForAnUnknownNameOrAnotherApplication()
         DataProviderSql.AddSqlApplication(New Application With {.AppID = 4, .AppName = "Other"})
         Globals.SetDefaultValue(4, "gardetro_tomos", "A")
-        Assert.Equal("", Globals.GetDefaultValue(3, "gardetro_tomos"))
+        Assert.Equal("", Globals.GetDefaultValue(Globals.App_ID, "gardetro_tomos"))
         Assert.Equal("", Globals.GetDefaultValue(4, "no_such_name"))
     End Sub
 

@@ -126,7 +126,7 @@ Public Class UserTests
         Assert.Equal("Ληξιαρχείο", CStr(r.AppName))
         r.RoleDescr = "Registrar"
         DataProviderSql.UpdateSqlRole(r)
-        Assert.Equal(id, CInt(ObjectDbLoader.LoadAllRoleFromDb("", "reg", "3", -1)(0).RoleID))
+        Assert.Equal(id, CInt(ObjectDbLoader.LoadAllRoleFromDb("", "reg", Globals.App_ID, -1)(0).RoleID))
         AddRole("Archivist")
         Assert.Equal("Archivist", CStr(ObjectDbLoader.LoadAllRoleFromDb(1)(0).RoleDescr))
         DataProviderSql.DeleteSqlRole(id)
@@ -185,13 +185,13 @@ Public Class UserTests
 
     <Fact>
     Public Sub ActionsAreAddedLoadedUpdatedAndDeleted()
-        Assert.Equal(10L, DataProviderSql.AddSqlAction(New SelroTo.Objects.Action With {.ActionID = 10, .ActionDescr = "Print", .AppID = 3, .ActionDateIn = New DateTime(2021, 3, 4)}))
+        Assert.Equal(10L, DataProviderSql.AddSqlAction(New SelroTo.Objects.Action With {.ActionID = 10, .ActionDescr = "Print", .AppID = Globals.App_ID, .ActionDateIn = New DateTime(2021, 3, 4)}))
         Dim a As SelroTo.Objects.Action = ObjectDbLoader.LoadActionFromDb(10)
         Assert.Equal(New DateTime(2021, 3, 4), CDate(a.ActionDateIn))
         a.ActionDescr = "Print birth"
         a.ActionDateIn = Nothing
         DataProviderSql.UpdateSqlAction(a)
-        Dim found As ActionCollection = ObjectDbLoader.LoadAllActionFromDb("", "print*b", "3", "", -1)
+        Dim found As ActionCollection = ObjectDbLoader.LoadAllActionFromDb("", "print*b", Globals.App_ID, "", -1)
         Assert.True(found(0).ActionDateIn_IsNull)
         AddAction(11, "Archive")
         Assert.Equal("Archive", CStr(ObjectDbLoader.LoadAllActionFromDb(1)(0).ActionDescr))
@@ -210,7 +210,7 @@ Public Class UserTests
         Assert.Equal("Print", CStr(r.ActionDescr))
         DataProviderSql.UpdateSqlUserRight(r)
         Assert.Equal("Archive", CStr(ObjectDbLoader.LoadAllUserRightFromDb(-1)(0).ActionDescr))
-        Assert.Equal(1, ObjectDbLoader.LoadAllUserRightFromDb(CStr(role), "1", "3", -1).Count)
+        Assert.Equal(1, ObjectDbLoader.LoadAllUserRightFromDb(CStr(role), "1", Globals.App_ID, -1).Count)
         DataProviderSql.DeleteSqlUserRight(role, 1)
         Assert.Equal(2, CInt(ObjectDbLoader.LoadAllUserRightFromDb("", "", "", -1)(0).ActionID))
         DataProviderSql.DeleteSqlUserRightForRole(role)
