@@ -1243,7 +1243,7 @@ Public Class Globals
             sCurrTomos = 1
         End If
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "BookEkth_MAX_AR_TOMOS"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "BookEkth_MAX_AR_TOMOS"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1264,7 +1264,7 @@ Public Class Globals
             sCurrTomos = 1
         End If
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "GARDETRO_MAX_AR_TOMOS"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "GARDETRO_MAX_AR_TOMOS"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1285,7 +1285,7 @@ Public Class Globals
             sCurrTomos = 1
         End If
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "gardetro_wed_max_ar_tomos"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "gardetro_wed_max_ar_tomos"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1307,7 +1307,7 @@ Public Class Globals
             sCurrTomos = 1
         End If
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "gardetro_ss_max_ar_tomos"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "gardetro_ss_max_ar_tomos"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1328,7 +1328,7 @@ Public Class Globals
             sCurrTomos = 1
         End If
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "gardetro_death_max_ar_tomos"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "gardetro_death_max_ar_tomos"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1345,7 +1345,7 @@ Public Class Globals
         Dim iRetVal As Integer         ' RetVal
         iRetVal = 0
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "BookEkth_MAX_AR_TOMOS"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "BookEkth_MAX_AR_TOMOS"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1364,7 +1364,7 @@ Public Class Globals
         Dim iRetVal As Integer         ' RetVal
         iRetVal = 0
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "GARDETRO_MAX_AR_TOMOS"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "GARDETRO_MAX_AR_TOMOS"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1383,7 +1383,7 @@ Public Class Globals
         Dim iRetVal As Integer         ' RetVal
         iRetVal = 0
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "gardetro_wed_max_ar_tomos"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "gardetro_wed_max_ar_tomos"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1402,7 +1402,7 @@ Public Class Globals
         Dim iRetVal As Integer         ' RetVal
         iRetVal = 0
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "gardetro_ss_max_ar_tomos"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "gardetro_ss_max_ar_tomos"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
@@ -1421,7 +1421,7 @@ Public Class Globals
         Dim iRetVal As Integer         ' RetVal
         iRetVal = 0
         Try
-            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(3, "gardetro_death_max_ar_tomos"))
+            iMaxTomos = System.Convert.ToInt32(GetDefaultValue(App_ID, "gardetro_death_max_ar_tomos"))
         Catch ex As Exception
             iMaxTomos = 0
         End Try
