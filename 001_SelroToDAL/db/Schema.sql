@@ -5,8 +5,8 @@
 -- Births
 -- ====================================================================================================
 
--- Birth records. Written by DataProviderSql.5/.6 (GenID read back through LastIdentity), read by
--- ObjectDbLoader.7-.9 and Globals.
+-- Birth records. Written by DataProviderSql.BirthAdd/.BirthUpdate (GenID read back through LastIdentity), read
+-- by ObjectDbLoader.BirthLoad/.BirthList/.BirthSearch and Globals.
 CREATE TABLE Gardetro_Gen (
     GenID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ID_Etos int NULL,
@@ -174,7 +174,7 @@ GO
 -- Marriages and civil partnerships
 -- ====================================================================================================
 
--- Marriage records. Written by DataProviderSql.11/.12/.13, read by ObjectDbLoader.16-.18 and Globals.
+-- Marriage records. Written by DataProviderSql.Marriage*, read by ObjectDbLoader.Marriage* and Globals.
 CREATE TABLE Gardetro_Wed (
     WedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ID_Etos int NULL,
@@ -310,7 +310,7 @@ CREATE TABLE Gardetro_Wed (
 )
 GO
 
--- Civil-partnership records. Written by DataProviderSql.15/.16/.17, read by ObjectDbLoader.23-.25 and Globals.
+-- Civil-partnership records. Written by DataProviderSql.Partnership*, read by ObjectDbLoader.Partnership* and Globals.
 CREATE TABLE Gardetro_SS (
     SSID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ID_Etos int NULL,
@@ -419,7 +419,7 @@ GO
 -- Deaths
 -- ====================================================================================================
 
--- Death records. Written by DataProviderSql.8/.9, read by ObjectDbLoader.12-.14 and Globals.
+-- Death records. Written by DataProviderSql.Death*, read by ObjectDbLoader.Death* and Globals.
 CREATE TABLE Gardetro_Death (
     DeathID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ID_Etos int NULL,
@@ -664,7 +664,7 @@ CREATE TABLE Gardetro_Pic (
 )
 GO
 
--- Postal addresses, written by DataProviderSql.2 and read through AddrRoad.SelectStatement.
+-- Postal addresses, written by DataProviderSql.UsersRolesAndLookups and read through AddrRoad.SelectStatement.
 CREATE TABLE Torlafen_EltaAddress (
     Addr_ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     street nvarchar(255) NULL,
@@ -940,9 +940,9 @@ GO
 
 -- ====================================================================================================
 -- Municipal registry tables (DimMain loaders read these from this database when Globals.Dim_ConString is empty)
--- ObjectDbLoader.20/.21 run DimMain.SelectStatement on Globals.Dim_ConString, or on this database when that is
--- empty. The registry's own database (and DimParam, which only Globals.Get_Dimotologio_OTA_info reads there)
--- belongs to another program.
+-- ObjectDbLoader.DimMain/.DimMainSpouseAndDeclarations run DimMain.SelectStatement on Globals.Dim_ConString,
+-- or on this database when that is empty. The registry's own database (and DimParam, which only
+-- Globals.Get_Dimotologio_OTA_info reads there) belongs to another program.
 -- ====================================================================================================
 
 -- Citizens of the municipal registry. ED_NeosArithMeridas is returned as DimMerida; DimMerida itself is only
