@@ -279,10 +279,10 @@ Partial Public Class ObjectDbLoader
 
     Dim l_sqlCommand As New SqlCommand("SELECT " & l_strTOP & " " & Gardetro_SS.SelectStatement & " " & _
                                        where_clause, l_oSqlConnection)
+    l_sqlCommand.Parameters.AddRange(l_Params.ToArray())
     Dim dr As SqlDataReader = Nothing
     Dim l_Col As New Gardetro_SSCollection
     Try
-    l_sqlCommand.Parameters.AddRange(l_Params.ToArray())
     dr = l_sqlCommand.ExecuteReader
     Do While dr.Read
       Dim l_Record As New Gardetro_SS
