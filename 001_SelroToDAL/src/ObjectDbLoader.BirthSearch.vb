@@ -309,7 +309,7 @@ Partial Public Class ObjectDbLoader
 
         If pFA_BirthDate <> "" Then
             Try
-                sqlWhere &= " AND T1.FA_BirthDate " & pFA_BirthDate
+                sqlWhere &= " AND T1.FA_BirthDate " & DateFilterSql(pFA_BirthDate, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -352,7 +352,7 @@ Partial Public Class ObjectDbLoader
 
         If pFA_ADT_Date <> "" Then
             Try
-                sqlWhere &= " AND T1.FA_ADT_Date " & pFA_ADT_Date
+                sqlWhere &= " AND T1.FA_ADT_Date " & DateFilterSql(pFA_ADT_Date, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -440,7 +440,7 @@ Partial Public Class ObjectDbLoader
 
         If pMA_BirthDate <> "" Then
             Try
-                sqlWhere &= " AND T1.MA_BirthDate " & pMA_BirthDate
+                sqlWhere &= " AND T1.MA_BirthDate " & DateFilterSql(pMA_BirthDate, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -468,7 +468,7 @@ Partial Public Class ObjectDbLoader
 
         If pMA_ADT_Date <> "" Then
             Try
-                sqlWhere &= " AND T1.MA_ADT_Date " & pMA_ADT_Date
+                sqlWhere &= " AND T1.MA_ADT_Date " & DateFilterSql(pMA_ADT_Date, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -481,7 +481,7 @@ Partial Public Class ObjectDbLoader
 
         If pVAP_Date <> "" Then
             Try
-                sqlWhere &= " AND T1.VAP_Date " & pVAP_Date
+                sqlWhere &= " AND T1.VAP_Date " & DateFilterSql(pVAP_Date, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -559,7 +559,7 @@ Partial Public Class ObjectDbLoader
 
         If pVAP_Dil_Date <> "" Then
             Try
-                sqlWhere &= " AND T1.VAP_Dil_Date " & pVAP_Dil_Date
+                sqlWhere &= " AND T1.VAP_Dil_Date " & DateFilterSql(pVAP_Dil_Date, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -576,7 +576,7 @@ Partial Public Class ObjectDbLoader
 
         If pOnomat_date <> "" Then
             Try
-                sqlWhere &= " AND T1.Onomat_date " & pOnomat_date
+                sqlWhere &= " AND T1.Onomat_date " & DateFilterSql(pOnomat_date, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -589,7 +589,7 @@ Partial Public Class ObjectDbLoader
 
         If pDeath_Vev_Date <> "" Then
             Try
-                sqlWhere &= " AND T1.Death_Vev_Date " & pDeath_Vev_Date
+                sqlWhere &= " AND T1.Death_Vev_Date " & DateFilterSql(pDeath_Vev_Date, sqlParams)
             Catch ex As Exception
 
             End Try
@@ -612,7 +612,7 @@ Partial Public Class ObjectDbLoader
 
         If pDeath_Date <> "" Then
             Try
-                sqlWhere &= " AND T1.Death_Date " & pDeath_Date
+                sqlWhere &= " AND T1.Death_Date " & DateFilterSql(pDeath_Date, sqlParams)
             Catch ex As Exception
 
             End Try

@@ -157,7 +157,7 @@ Partial Public Class ObjectDbLoader
 
         If pDilD_ADT_Date <> "" Then
             Try
-                sqlWhereClause &= " AND DilD_ADT_Date " & pDilD_ADT_Date
+                sqlWhereClause &= " AND DilD_ADT_Date " & DateFilterSql(pDilD_ADT_Date, oParams)
             Catch ex As Exception
             End Try
         End If
@@ -213,7 +213,7 @@ Partial Public Class ObjectDbLoader
 
         If pDead_BirthDate <> "" Then
             Try
-                sqlWhereClause &= " AND Dead_BirthDate " & pDead_BirthDate
+                sqlWhereClause &= " AND Dead_BirthDate " & DateFilterSql(pDead_BirthDate, oParams)
             Catch ex As Exception
             End Try
         End If
@@ -362,7 +362,7 @@ Partial Public Class ObjectDbLoader
 
         If pDD_CertDate <> "" Then
             Try
-                sqlWhereClause &= " AND DD_CertDate " & pDD_CertDate
+                sqlWhereClause &= " AND DD_CertDate " & DateFilterSql(pDD_CertDate, oParams)
             Catch ex As Exception
             End Try
         End If

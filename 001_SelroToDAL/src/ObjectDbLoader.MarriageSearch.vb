@@ -224,7 +224,7 @@ Partial Public Class ObjectDbLoader
         If pM_AddrCountry <> "" Then strWhere = strWhere & " AND M_AddrCountry LIKE " & AddGardetro_WedParam(oParams, pM_AddrCountry.Replace("*", "%") & "%")
         If pM_BirthDate <> "" Then
             Try
-                strWhere = strWhere & " AND M_BirthDate " & pM_BirthDate
+                strWhere = strWhere & " AND M_BirthDate " & DateFilterSql(pM_BirthDate, oParams)
             Catch e As Exception
             End Try
         End If
@@ -237,7 +237,7 @@ Partial Public Class ObjectDbLoader
         If pM_ADT_Ekdosi <> "" Then strWhere = strWhere & " AND M_ADT_Ekdosi LIKE " & AddGardetro_WedParam(oParams, pM_ADT_Ekdosi.Replace("*", "%") & "%")
         If pM_ADT_Date <> "" Then
             Try
-                strWhere = strWhere & " AND M_ADT_Date " & pM_ADT_Date
+                strWhere = strWhere & " AND M_ADT_Date " & DateFilterSql(pM_ADT_Date, oParams)
             Catch e As Exception
             End Try
         End If
@@ -264,7 +264,7 @@ Partial Public Class ObjectDbLoader
         If pF_AddrCountry <> "" Then strWhere = strWhere & " AND F_AddrCountry LIKE " & AddGardetro_WedParam(oParams, pF_AddrCountry.Replace("*", "%") & "%")
         If pF_BirthDate <> "" Then
             Try
-                strWhere = strWhere & " AND F_BirthDate " & pF_BirthDate
+                strWhere = strWhere & " AND F_BirthDate " & DateFilterSql(pF_BirthDate, oParams)
             Catch e As Exception
             End Try
         End If
@@ -277,7 +277,7 @@ Partial Public Class ObjectDbLoader
         If pF_ADT_Ekdosi <> "" Then strWhere = strWhere & " AND F_ADT_Ekdosi LIKE " & AddGardetro_WedParam(oParams, pF_ADT_Ekdosi.Replace("*", "%") & "%")
         If pF_ADT_Date <> "" Then
             Try
-                strWhere = strWhere & " AND F_ADT_Date " & pF_ADT_Date
+                strWhere = strWhere & " AND F_ADT_Date " & DateFilterSql(pF_ADT_Date, oParams)
             Catch e As Exception
             End Try
         End If
@@ -293,7 +293,7 @@ Partial Public Class ObjectDbLoader
         If pDil_ADT_Ekdosi <> "" Then strWhere = strWhere & " AND Dil_ADT_Ekdosi LIKE " & AddGardetro_WedParam(oParams, pDil_ADT_Ekdosi.Replace("*", "%") & "%")
         If pDil_ADT_Date <> "" Then
             Try
-                strWhere = strWhere & " AND Dil_ADT_Date " & pDil_ADT_Date
+                strWhere = strWhere & " AND Dil_ADT_Date " & DateFilterSql(pDil_ADT_Date, oParams)
             Catch e As Exception
             End Try
         End If
@@ -310,7 +310,7 @@ Partial Public Class ObjectDbLoader
         If pDivD_ADT_Ekdosi <> "" Then strWhere = strWhere & " AND DivD_ADT_Ekdosi LIKE " & AddGardetro_WedParam(oParams, pDivD_ADT_Ekdosi.Replace("*", "%") & "%")
         If pDivD_ADT_Date <> "" Then
             Try
-                strWhere = strWhere & " AND DivD_ADT_Date " & pDivD_ADT_Date
+                strWhere = strWhere & " AND DivD_ADT_Date " & DateFilterSql(pDivD_ADT_Date, oParams)
             Catch e As Exception
             End Try
         End If

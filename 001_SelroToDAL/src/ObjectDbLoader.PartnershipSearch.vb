@@ -164,7 +164,7 @@ Partial Public Class ObjectDbLoader
     If Not pM_AddrCountry = "" Then where_clause += " AND T1.M_AddrCountry LIKE @pM_AddrCountry" : l_Params.Add(New SqlParameter("@pM_AddrCountry", pM_AddrCountry.Replace("*", "%") & "%"))
     If Not pM_BirthDate = "" Then
       Try
-        where_clause += " AND T1.M_BirthDate " & pM_BirthDate
+        where_clause += " AND T1.M_BirthDate " & DateFilterSql(pM_BirthDate, l_Params)
       Catch ex As Exception
       End Try
     End If
@@ -175,7 +175,7 @@ Partial Public Class ObjectDbLoader
     If Not pM_ADT_Ekdosi = "" Then where_clause += " AND T1.M_ADT_Ekdosi LIKE @pM_ADT_Ekdosi" : l_Params.Add(New SqlParameter("@pM_ADT_Ekdosi", pM_ADT_Ekdosi.Replace("*", "%") & "%"))
     If Not pM_ADT_Date = "" Then
       Try
-        where_clause += " AND T1.M_ADT_Date " & pM_ADT_Date
+        where_clause += " AND T1.M_ADT_Date " & DateFilterSql(pM_ADT_Date, l_Params)
       Catch ex As Exception
       End Try
     End If
@@ -194,7 +194,7 @@ Partial Public Class ObjectDbLoader
     If Not pF_AddrCountry = "" Then where_clause += " AND T1.F_AddrCountry LIKE @pF_AddrCountry" : l_Params.Add(New SqlParameter("@pF_AddrCountry", pF_AddrCountry.Replace("*", "%") & "%"))
     If Not pF_BirthDate = "" Then
       Try
-        where_clause += " AND T1.F_BirthDate " & pF_BirthDate
+        where_clause += " AND T1.F_BirthDate " & DateFilterSql(pF_BirthDate, l_Params)
       Catch ex As Exception
       End Try
     End If
@@ -205,7 +205,7 @@ Partial Public Class ObjectDbLoader
     If Not pF_ADT_Ekdosi = "" Then where_clause += " AND T1.F_ADT_Ekdosi LIKE @pF_ADT_Ekdosi" : l_Params.Add(New SqlParameter("@pF_ADT_Ekdosi", pF_ADT_Ekdosi.Replace("*", "%") & "%"))
     If Not pF_ADT_Date = "" Then
       Try
-        where_clause += " AND T1.F_ADT_Date " & pF_ADT_Date
+        where_clause += " AND T1.F_ADT_Date " & DateFilterSql(pF_ADT_Date, l_Params)
       Catch ex As Exception
       End Try
     End If
@@ -220,7 +220,7 @@ Partial Public Class ObjectDbLoader
     If Not pDil_ADT_Ekdosi = "" Then where_clause += " AND T1.Dil_ADT_Ekdosi LIKE @pDil_ADT_Ekdosi" : l_Params.Add(New SqlParameter("@pDil_ADT_Ekdosi", pDil_ADT_Ekdosi.Replace("*", "%") & "%"))
     If Not pDil_ADT_Date = "" Then
       Try
-        where_clause += " AND T1.Dil_ADT_Date " & pDil_ADT_Date
+        where_clause += " AND T1.Dil_ADT_Date " & DateFilterSql(pDil_ADT_Date, l_Params)
       Catch ex As Exception
       End Try
     End If
@@ -238,20 +238,20 @@ Partial Public Class ObjectDbLoader
     If Not pDivD_ADT_Ekdosi = "" Then where_clause += " AND T1.DivD_ADT_Ekdosi LIKE @pDivD_ADT_Ekdosi" : l_Params.Add(New SqlParameter("@pDivD_ADT_Ekdosi", pDivD_ADT_Ekdosi.Replace("*", "%") & "%"))
     If Not pDivD_ADT_Date = "" Then
       Try
-        where_clause += " AND T1.DivD_ADT_Date " & pDivD_ADT_Date
+        where_clause += " AND T1.DivD_ADT_Date " & DateFilterSql(pDivD_ADT_Date, l_Params)
       Catch ex As Exception
       End Try
     End If
 
     If Not pDiv_Date = "" Then
       Try
-        where_clause += " AND T1.Div_Date " & pDiv_Date
+        where_clause += " AND T1.Div_Date " & DateFilterSql(pDiv_Date, l_Params)
       Catch ex As Exception
       End Try
     End If
     If Not pDiv_DilDate = "" Then
       Try
-        where_clause += " AND T1.Div_DilDate " & pDiv_DilDate
+        where_clause += " AND T1.Div_DilDate " & DateFilterSql(pDiv_DilDate, l_Params)
       Catch ex As Exception
       End Try
     End If

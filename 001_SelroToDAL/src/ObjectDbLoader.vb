@@ -574,4 +574,32 @@ Partial Public Class ObjectDbLoader
         Return col
     End Function
 #End Region '"Nomarxia"
+
+#Region "Date filters"
+    ''' <summary>
+    ''' The searches take a date filter as an operator and a date, as in "&gt;= '2020-01-31'",
+    ''' "BETWEEN '2020-01-01' AND '2020-12-31'" or "IS NULL". This returns the filter with its dates
+    ''' as parameters added to pParams. Any other text, or a date that cannot be read, throws, and
+    ''' the search then skips the filter.
+    ''' </summary>
+    Friend Shared Function DateFilterSql(ByVal pFilter As String, ByVal pParams As List(Of SqlParameter)) As String
+        Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(pFilter, "^\s*IS\s+(NOT\s+)?NULL\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase)
+        If m.Success Then Return " IS " & m.Groups(1).Value.ToUpper() & "NULL"
+        m = Text.RegularExpressions.Regex.Match(pFilter, "^\s*BETWEEN\s+'?([^']+?)'?\s+AND\s+'?([^']+?)'?\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim dtFrom As DateTime = Convert.ToDateTime(m.Groups(1).Value)
+            Dim dtTo As DateTime = Convert.ToDateTime(m.Groups(2).Value)
+            Return " BETWEEN " & AddDateFilterParam(pParams, dtFrom) & " AND " & AddDateFilterParam(pParams, dtTo)
+        End If
+        m = Text.RegularExpressions.Regex.Match(pFilter, "^\s*(=|<>|!=|<=|>=|<|>)\s*'?([^']+?)'?\s*$")
+        If Not m.Success Then Throw New FormatException(pFilter)
+        Return " " & m.Groups(1).Value & " " & AddDateFilterParam(pParams, Convert.ToDateTime(m.Groups(2).Value))
+    End Function
+
+    Private Shared Function AddDateFilterParam(ByVal pParams As List(Of SqlParameter), ByVal pValue As DateTime) As String
+        Dim strName As String = "@pDateFilter" & pParams.Count
+        pParams.Add(New SqlParameter(strName, pValue))
+        Return strName
+    End Function
+#End Region
 End Class

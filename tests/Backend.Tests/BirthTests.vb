@@ -118,6 +118,8 @@ Public Class BirthTests
         Assert.Equal(#3/5/2024#, CDate(found(0).Birth_Date))
         Assert.Equal("Κ.", CStr(found(0).MA_Dim_OTA_Pre))
         Assert.Equal("Δ.", CStr(found(0).FA_Dim_OTA_Pre))
+        Dim withMother = DataProviderSql.AddSqlGardetro_Gen(New Gardetro_Gen With {.MA_BirthDate = #2/20/1994#})
+        Assert.Equal(withMother, CLng(Assert.Single(Search(-1, "pMA_BirthDate", "<> '1994-02-21'").ToArray()).GenID))
     End Sub
 
     <Fact>

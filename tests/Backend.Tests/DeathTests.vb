@@ -165,6 +165,18 @@ Public Class DeathTests
     End Sub
 
     <Fact>
+    Public Sub SearchDeaths_ByADateFilterWithItsOperator()
+        Dim a As Gardetro_Death = NewDeath(2024, "1", 1, "Α") : a.Dead_BirthDate = New DateTime(1940, 5, 1)
+        Dim b As Gardetro_Death = NewDeath(2024, "1", 2, "Β") : b.Dead_BirthDate = New DateTime(1955, 2, 3)
+        Add(a) : Add(b) : Add(NewDeath(2024, "1", 3, "Γ"))
+        Dim byBirthDate = Function(f As String) MarriageTests.Search("LoadAllGardetro_DeathFromDb", -1, "pDead_BirthDate", f).Cast(Of Gardetro_Death)().Select(Function(d) CStr(d.Dead_Lname)).ToArray()
+        Assert.Equal({"Β"}, byBirthDate(">= '1950-01-01'"))
+        Assert.Equal({"Α"}, byBirthDate("BETWEEN '1940-01-01' AND '1940-12-31'"))
+        Assert.Equal({"Γ"}, byBirthDate("IS NULL"))
+        Assert.Equal(3, byBirthDate("1955-02-03").Length)
+    End Sub
+
+    <Fact>
     Public Sub KeepChildren_AddEditLoadListSearchRemove()
         Dim death As Long = Add(NewDeath(2024, "1", 1, "Α"))
         Dim id As Long = AddChild(death, "Νίκος")

@@ -173,6 +173,9 @@ Public Class MarriageTests
         Dim found As Gardetro_WedCollection = Search("LoadAllGardetro_WedFromDb", -1,
             "pM_LName", "παπα*ος", "pW_FromDate", "2024-06-01", "pW_ToDate", "2024-06-30")
         Assert.Equal("Παπαδόπουλος", CStr(Assert.Single(found).M_LName))
+        Dim w As Gardetro_Wed = Wed(4, "Βλάχος", Nothing) : w.M_BirthDate = New DateTime(1980, 1, 5)
+        DataProviderSql.AddSqlGardetro_Wed(w)
+        Assert.Equal("Βλάχος", CStr(Assert.Single(Search("LoadAllGardetro_WedFromDb", -1, "pM_BirthDate", "= '1980-01-05'").Cast(Of Gardetro_Wed)()).M_LName))
     End Sub
 
     <Fact>

@@ -124,6 +124,9 @@ Public Class PartnershipTests
         Assert.Single(MarriageTests.Search("LoadAllGardetro_SSFromDb", -1, "pDiv_Praxi", "λ-15"))
         Assert.Single(MarriageTests.Search("LoadAllGardetro_SSFromDb", -1, "pDiv_Typos", "2"))
         Assert.Single(MarriageTests.Search("LoadAllGardetro_SSFromDb", -1, "pSST_FName", "κώ"))
+        s.Div_Date = New DateTime(2024, 5, 1)
+        DataProviderSql.AddSqlGardetro_SS(s)
+        Assert.Single(MarriageTests.Search("LoadAllGardetro_SSFromDb", -1, "pDiv_Date", "< '2024-06-01'"))
     End Sub
 
 End Class
