@@ -85,6 +85,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllSurnameFromDb(ByVal pSurnameID As String, ByVal pSurnameDescr As String, ByVal iCount As Integer) As Objects.SurnameCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oSurnames As Objects.Surnames
@@ -132,6 +133,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oSurnamesCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
 #End Region
@@ -209,6 +213,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllF_SurnameFromDb(ByVal pSurnameID As String, ByVal pSurnameDescr As String, ByVal iCount As Integer) As Objects.F_SurnameCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oSurnames As Objects.F_Surname
@@ -250,6 +255,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oSurnamesCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
 #End Region
@@ -329,6 +337,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllW_PlaceFromDb(ByVal pW_PlaceID As String, ByVal pW_PlaceDescr As String, ByVal iCount As Integer) As Objects.Wed_PlaceCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oWed_Place As Objects.Wed_Place
@@ -372,6 +381,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oWed_PlaceCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 #End Region
 
@@ -451,6 +463,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllWT_NameFromDb(ByVal pWT_NameID As String, ByVal pWT_NameDescr As String, ByVal iCount As Integer) As Objects.WT_NameCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oWT_Name As Objects.WT_Name
@@ -495,6 +508,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oWT_NameCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
 #End Region
