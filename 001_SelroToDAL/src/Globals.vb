@@ -604,8 +604,8 @@ Public Class Globals
         Dim ds As DataSet = New DataSet()
         da.Fill(ds)
         If Not da Is Nothing Then
-            If Not ds.Tables Is Nothing Then
-                lret = ds.Tables(0).Rows(0)("ODOS")
+            If ds.Tables(0).Rows.Count > 0 Then
+                lret = "" & ds.Tables(0).Rows(0)("ODOS")
             End If
         End If
         da.Dispose()

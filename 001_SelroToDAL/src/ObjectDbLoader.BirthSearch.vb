@@ -671,6 +671,8 @@ Partial Public Class ObjectDbLoader
             sqlRead = sqlCmd.ExecuteReader()
         Catch exDb As Exception
             Console.WriteLine(exDb.Message)
+            cn.Dispose()
+            Throw
         End Try
 
         Dim myCollection As New Gardetro_GenCollection

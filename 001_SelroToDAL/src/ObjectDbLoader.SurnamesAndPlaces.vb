@@ -48,6 +48,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllSurnameFromDb(ByVal iCount As Integer) As Objects.SurnameCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oSurnames As Objects.Surnames
@@ -77,6 +78,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oSurnameCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -181,6 +185,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllF_SurnameFromDb(ByVal iCount As Integer) As Objects.F_SurnameCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oSurnames As Objects.F_Surname
@@ -205,6 +210,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oSurnameCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -305,6 +313,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllW_PlaceFromDb(ByVal iCount As Integer) As Objects.Wed_PlaceCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oWed_Place As Objects.Wed_Place
@@ -329,6 +338,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oWed_PlaceCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -430,6 +442,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllWT_NameFromDb(ByVal iCount As Integer) As Objects.WT_NameCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oWT_Name As Objects.WT_Name
@@ -455,6 +468,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oWT_NameCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -562,6 +578,7 @@ Partial Public Class ObjectDbLoader
     ''' </summary>
     Public Shared Function LoadAllTorlafen_EltaAddressFromDb(ByVal iCount As Integer) As AddrRoadCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oAddress As AddrRoad
@@ -594,6 +611,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oAddressCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
 
@@ -608,6 +628,7 @@ Partial Public Class ObjectDbLoader
         ByVal pArea As String, _
         ByVal iCount As Integer) As AddrRoadCollection
         Dim oConnection As SqlConnection = GetNewConnection()
+        Try
         Dim oCommand As SqlCommand
         Dim oDataReader As SqlDataReader
         Dim oAddress As AddrRoad
@@ -673,6 +694,9 @@ Partial Public Class ObjectDbLoader
         oConnection.Dispose()
 
         Return oAddressCollection
+        Finally
+            oConnection.Dispose()
+        End Try
     End Function
 
 #End Region

@@ -120,6 +120,7 @@ Public Class BirthTests
         Assert.Equal("Δ.", CStr(found(0).FA_Dim_OTA_Pre))
         Dim withMother = DataProviderSql.AddSqlGardetro_Gen(New Gardetro_Gen With {.MA_BirthDate = #2/20/1994#})
         Assert.Equal(withMother, CLng(Assert.Single(Search(-1, "pMA_BirthDate", "<> '1994-02-21'").ToArray()).GenID))
+        Assert.Throws(Of Reflection.TargetInvocationException)(Function() Search(-2))
     End Sub
 
     <Fact>

@@ -32,6 +32,7 @@ Public Class DirectoryTests
         Assert.Equal(CInt(id), CInt(ObjectDbLoader.LoadAllKlinikesFromDb("", "μαι*έλ", "πάτ", "", "", "", "", "", "", "", "", -1)(0).ClinicID))
         DataProviderSql.DeleteSqlKlinikes(id)
         Assert.Equal(1, ObjectDbLoader.LoadAllKlinikesFromDb(-1).Count)
+        Assert.Equal("", Globals.Get_Clinic_Place(CStr(id)))
         Assert.Null(ObjectDbLoader.LoadKlinikesFromDb(id).ClinicID)
     End Sub
 
